@@ -76,7 +76,7 @@ Partial Class frmAdRemover
         '
         'AdsBindingSource
         '
-        Me.AdsBindingSource.DataMember = "tb_ads"
+        Me.AdsBindingSource.DataMember = "Ads"
         Me.AdsBindingSource.DataSource = Me.AdRemover
         '
         'AdRemover

@@ -24,7 +24,7 @@ Public Class frmAdRemover
         Try
             Dim rules As New ArrayList
             rules.Clear()
-            rules = CType(splitter.SplitLines(CStr(A.ApplicationState.Instance.Settings.GetSetting("AdRemover", "tb_ads", ""))), ArrayList)
+            rules = CType(splitter.Split_Array(CStr(A.ApplicationState.Instance.Settings.GetSetting("AdRemover", "tb_ads", ""))), ArrayList)
             ' Clearing first keeps a reload, such as the one after Add, from duplicating rows.
             AdRemover.Tables(0).Rows.Clear()
             For d As Integer = 0 To rules.Count - 1

@@ -12,7 +12,7 @@ Public Class frmFind
     Private Sub frmFind_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If reading the current row fails, searching starts at row 0.
-            curRow = LibVlc.g.CurRow.Index
+            curRow = frmMainMenu.gridControl.CurRow.Index
         Catch ex As Exception
             curRow = 0
         End Try
@@ -23,15 +23,15 @@ Public Class frmFind
     Private Sub btnFind_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFind.Click
         Try
             Dim start As Integer = curRow
-            Dim [end] As Integer = LibVlc.g.Rows.Count - 1
+            Dim [end] As Integer = frmMainMenu.gridControl.Rows.Count - 1
 
             ' There is no wrap-around, so once start passes the last row nothing is found.
             For i As Integer = start To [end] Step 1
                 ' Matching is case-sensitive, and empty search text matches every row.
-                If CStr(LibVlc.g.Cells(i, "TEXT").Value).Contains(Me.txtFind.Text) Then
-                    LibVlc.g.Cells(i, "TEXT").Selected = True
+                If CStr(frmMainMenu.gridControl.Cells(i, "C2b6806f4dc80544010de26e0c5572f9f").Value).Contains(Me.txtFind.Text) Then
+                    frmMainMenu.gridControl.Cells(i, "C2b6806f4dc80544010de26e0c5572f9f").Selected = True
                     ' Resumes one past the grid's current row, not one past i.
-                    curRow = LibVlc.g.CurRow.Index + 1
+                    curRow = frmMainMenu.gridControl.CurRow.Index + 1
                     Return
                 End If
             Next

@@ -56,29 +56,29 @@ Partial Public Class frmMainMenu
 
             ' Each failed conversion leaves the fields already set with their new values, because
             ' the empty Catch stops at the first failure.
-            NodeData = Split(igEditor.CurRow.Cells("FromTime").Text, ":", -1, CompareMethod.Binary)
+            NodeData = Split(gridControl.CurRow.Cells("Cbd826e3b9f97ad3432d76c5fd164177d").Text, ":", -1, CompareMethod.Binary)
             nudFromHours.Value = CDec(NodeData(0))
             nudFromMinutes.Value = CDec(NodeData(1))
             nudFromSeconds.Value = CDec(NodeData(2))
 
-            NodeData = Split(igEditor.CurRow.Cells("ToTime").Text, ":", -1, CompareMethod.Binary)
+            NodeData = Split(gridControl.CurRow.Cells("C0a3eae85f72ba20f1bd76a2205f18071").Text, ":", -1, CompareMethod.Binary)
             nudToHours.Value = CDec(NodeData(0))
             nudToMinutes.Value = CDec(NodeData(1))
             nudToSeconds.Value = CDec(NodeData(2))
 
-            txtTranslation.Text = igEditor.CurRow.Cells("Translation").Text
+            txtTranslation.Text = gridControl.CurRow.Cells("C2b6806f4dc80544010de26e0c5572f9f").Text
 
         Catch ex As Exception
         End Try
 
-        If frmSubtitleSynchTranlation.Visible Then
+        If frmMediaPlayer.Visible Then
 
             Try
 
                 ' IsSeeking is True only for the duration of the time assignment.
-                frmSubtitleSynchTranlation.IsSeeking = True
-                frmSubtitleSynchTranlation.MediaPlayer.Time = frmSubtitleSynchTranlation.ParseFourPartKey(igEditor.CurRow.Cells("FromTime").Text)
-                frmSubtitleSynchTranlation.IsSeeking = False
+                frmMediaPlayer._isScrubbing = True
+                frmMediaPlayer._mediaPlayer.Time = frmMediaPlayer.ParseTime(gridControl.CurRow.Cells("Cbd826e3b9f97ad3432d76c5fd164177d").Text)
+                frmMediaPlayer._isScrubbing = False
 
             Catch ex As Exception
             End Try
@@ -93,17 +93,17 @@ Partial Public Class frmMainMenu
 
             Dim NodeData() As String = Nothing
 
-            NodeData = Split(igEditor.CurRow.Cells("FromTime").Text, ":", -1, CompareMethod.Binary)
+            NodeData = Split(gridControl.CurRow.Cells("Cbd826e3b9f97ad3432d76c5fd164177d").Text, ":", -1, CompareMethod.Binary)
             nudFromHours.Value = CDec(NodeData(0))
             nudFromMinutes.Value = CDec(NodeData(1))
             nudFromSeconds.Value = CDec(NodeData(2))
 
-            NodeData = Split(igEditor.CurRow.Cells("ToTime").Text, ":", -1, CompareMethod.Binary)
+            NodeData = Split(gridControl.CurRow.Cells("C0a3eae85f72ba20f1bd76a2205f18071").Text, ":", -1, CompareMethod.Binary)
             nudToHours.Value = CDec(NodeData(0))
             nudToMinutes.Value = CDec(NodeData(1))
             nudToSeconds.Value = CDec(NodeData(2))
 
-            txtTranslation.Text = igEditor.CurRow.Cells("Translation").Text
+            txtTranslation.Text = gridControl.CurRow.Cells("C2b6806f4dc80544010de26e0c5572f9f").Text
 
         Catch ex As Exception
         End Try
@@ -117,10 +117,10 @@ Partial Public Class frmMainMenu
             If e.KeyCode = Keys.NumPad7 Then
 
                 ' After removal, Index points at the row that moved into the deleted one's place.
-                Dim Index As Integer = igEditor.CurRow.Index
+                Dim Index As Integer = gridControl.CurRow.Index
 
                 Try
-                    igEditor.Rows.RemoveAt(Index)
+                    gridControl.Rows.RemoveAt(Index)
                 Catch ex As Exception
                 End Try
 
@@ -130,9 +130,9 @@ Partial Public Class frmMainMenu
                     ' past the last row throws and ends the loop.
                     Do
 
-                        igEditor.Rows(Index).Selected = False
+                        gridControl.Rows(Index).Selected = False
 
-                        If Not (igEditor.Rows(Index).Visible And igEditor.Rows(Index).Expanded) Then Exit Do
+                        If Not (gridControl.Rows(Index).Visible And gridControl.Rows(Index).Expanded) Then Exit Do
 
                         Index += 1
 
@@ -151,7 +151,7 @@ Partial Public Class frmMainMenu
 
             Try
 
-                Clipboard.SetText(igEditor.CurCell.Text)
+                Clipboard.SetText(gridControl.CurCell.Text)
 
             Catch ex As Exception
             End Try

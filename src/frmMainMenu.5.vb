@@ -3,6 +3,12 @@ Imports TenTec.Windows.iGridLib
 Partial Public Class frmMainMenu
     Inherits System.Windows.Forms.Form
 
+    ' The grid's column keys: number, start, end, text and ad flag.
+    Private Const giListDosyaAdi As String = "C56ce2d977494945334f790c45079654"
+    Private Const giListBslZaman As String = "Cbd826e3b9f97ad3432d76c5fd164177d"
+    Private Const giListBitZaman As String = "C0a3eae85f72ba20f1bd76a2205f18071"
+    Private Const giListTramlat As String = "C2b6806f4dc80544010de26e0c5572f9f"
+    Private Const giListBitisZamaniText As String = "C257da7d1fa4fe9a16f10b1379c4fc4e3"
 
     ''' <summary>
     ''' Inserts a blank subtitle row below the current one, timed from the hour, minute and second
@@ -14,8 +20,8 @@ Partial Public Class frmMainMenu
             Try
                 ' Captured before Rows.Add appends at the end, so Move below can place the new row
                 ' right after the current one.
-                Dim secilenSatirIndex As Integer = GiridSub.CurRow.Index
-                Dim secilenSatir As iGRow = GiridSub.Rows.Add()
+                Dim secilenSatirIndex As Integer = gridControl.CurRow.Index
+                Dim secilenSatir As iGRow = gridControl.Rows.Add()
 
                 secilenSatir.Cells(giListDosyaAdi).Value = ""
                 secilenSatir.Cells(giListBslZaman).Value = ""
@@ -28,47 +34,47 @@ Partial Public Class frmMainMenu
 
                 ' This writes back into the field: seconds 5 gives a start of 6.002, and the next
                 ' step leaves 6.003 there.
-                Txt_vlc_Sure.Value = CDbl(Txt_vlc_Sure.Value) + 1.002
+                nudToSeconds.Value = CDbl(nudToSeconds.Value) + 1.002
 
-                If Txt_vlc_Saat.Value < 10 Then
-                    ilksaniye = "0" & CStr(Txt_vlc_Saat.Value)
+                If nudToHours.Value < 10 Then
+                    ilksaniye = "0" & CStr(nudToHours.Value)
                 Else
-                    ilksaniye = CStr(Txt_vlc_Saat.Value)
+                    ilksaniye = CStr(nudToHours.Value)
                 End If
 
-                If Txt_vlc_Dakika.Value < 10 Then
-                    ilksaniye = ilksaniye & ":0" & CStr(Txt_vlc_Dakika.Value)
+                If nudToMinutes.Value < 10 Then
+                    ilksaniye = ilksaniye & ":0" & CStr(nudToMinutes.Value)
                 Else
-                    ilksaniye = ilksaniye & ":" & CStr(Txt_vlc_Dakika.Value)
+                    ilksaniye = ilksaniye & ":" & CStr(nudToMinutes.Value)
                 End If
 
                 ' CStr keeps the value's own decimals, while the end time is padded to three by
                 ' Format.
-                If Txt_vlc_Sure.Value < 10 Then
-                    ilksaniye = ilksaniye & ":0" & CStr(Txt_vlc_Sure.Value)
+                If nudToSeconds.Value < 10 Then
+                    ilksaniye = ilksaniye & ":0" & CStr(nudToSeconds.Value)
                 Else
-                    ilksaniye = ilksaniye & ":" & CStr(Txt_vlc_Sure.Value)
+                    ilksaniye = ilksaniye & ":" & CStr(nudToSeconds.Value)
                 End If
 
                 ' The end time is one millisecond after the start.
-                Txt_vlc_Sure.Value = CDbl(Txt_vlc_Sure.Value) + 0.001
+                nudToSeconds.Value = CDbl(nudToSeconds.Value) + 0.001
 
-                If Txt_vlc_Saat.Value < 10 Then
-                    ikincisaniye = "0" & CStr(Txt_vlc_Saat.Value)
+                If nudToHours.Value < 10 Then
+                    ikincisaniye = "0" & CStr(nudToHours.Value)
                 Else
-                    ikincisaniye = CStr(Txt_vlc_Saat.Value)
+                    ikincisaniye = CStr(nudToHours.Value)
                 End If
 
-                If Txt_vlc_Dakika.Value < 10 Then
-                    ikincisaniye = ikincisaniye & ":0" & CStr(Txt_vlc_Dakika.Value)
+                If nudToMinutes.Value < 10 Then
+                    ikincisaniye = ikincisaniye & ":0" & CStr(nudToMinutes.Value)
                 Else
-                    ikincisaniye = ikincisaniye & ":" & CStr(Txt_vlc_Dakika.Value)
+                    ikincisaniye = ikincisaniye & ":" & CStr(nudToMinutes.Value)
                 End If
 
-                If Txt_vlc_Sure.Value < 10 Then
-                    ikincisaniye = ikincisaniye & ":" & Format(Txt_vlc_Sure.Value, "00.000")
+                If nudToSeconds.Value < 10 Then
+                    ikincisaniye = ikincisaniye & ":" & Format(nudToSeconds.Value, "00.000")
                 Else
-                    ikincisaniye = ikincisaniye & ":" & Format(Txt_vlc_Sure.Value, "00.000")
+                    ikincisaniye = ikincisaniye & ":" & Format(nudToSeconds.Value, "00.000")
                 End If
 
                 secilenSatir.Cells(giListBslZaman).Value = FormatTimeCode(ParseFourPartKey(ilksaniye))
@@ -76,9 +82,9 @@ Partial Public Class frmMainMenu
 
                 secilenSatir.Move(secilenSatirIndex + 1)
                 secilenSatir.Cells(giListBslZaman).Selected = True
-                GiridSub.PerformAction(iGActions.GoNextRow)
+                gridControl.PerformAction(iGActions.GoNextRow)
                 zFrm.Dispose()
-                GiridSub.Rows.AutoHeight()
+                gridControl.Rows.AutoHeight()
             Catch ex As Exception
             End Try
 

@@ -6,10 +6,10 @@ Partial Public Class frmMainMenu
         Try
             Dim SpliterUI As New sub_spliter
             Try
-                Dim Row As Integer = g_main.DefaultRow.Height
+                Dim Row As Integer = gridControl.DefaultRow.Height
                 ' With no current cell, CurCell is Nothing and this line throws, which the Catch
                 ' swallows.
-                Dim ClickedRow As iGRow = g_main.CurCell.Row
+                Dim ClickedRow As iGRow = gridControl.CurCell.Row
 
                 ' The cells are cleared before any time is built, so if anything below throws, the
                 ' empty Catch ends the method and the row stays blank.
@@ -22,52 +22,52 @@ Partial Public Class frmMainMenu
                 Dim Timing_Start As String = ""
                 Dim Timing_end As String = ""
 
-                nudMilliseconds.Value = CDec(CDbl(nudMilliseconds.Value) - A.ValueProvider.ReadDouble(1520))
+                nudFromSeconds.Value = CDec(CDbl(nudFromSeconds.Value) - A.ValueProvider.ReadDouble(1520))
                 ' Each time part takes one of two joining strings, chosen by comparing the control
                 ' value against a configured threshold.
-                If Decimal.Compare(nudMinutes.Value, CDec(A.ValueProvider.ReadInt32(1528))) < A.ValueProvider.ReadInt32(1532) Then
-                    Timing_Start = A.StringProvider.GetString(11303) & CStr(nudMinutes.Value)
+                If Decimal.Compare(nudFromHours.Value, CDec(A.ValueProvider.ReadInt32(1528))) < A.ValueProvider.ReadInt32(1532) Then
+                    Timing_Start = A.StringProvider.GetString(11303) & CStr(nudFromHours.Value)
                 Else
-                    Timing_Start = CStr(nudMinutes.Value)
+                    Timing_Start = CStr(nudFromHours.Value)
                 End If
-                If Decimal.Compare(nudSeconds.Value, CDec(A.ValueProvider.ReadInt32(1536))) < A.ValueProvider.ReadInt32(1540) Then
-                    Timing_Start = Timing_Start & A.StringProvider.GetString(11306) & CStr(nudSeconds.Value)
+                If Decimal.Compare(nudFromMinutes.Value, CDec(A.ValueProvider.ReadInt32(1536))) < A.ValueProvider.ReadInt32(1540) Then
+                    Timing_Start = Timing_Start & A.StringProvider.GetString(11306) & CStr(nudFromMinutes.Value)
                 Else
-                    Timing_Start = Timing_Start & A.StringProvider.GetString(1320) & CStr(nudSeconds.Value)
+                    Timing_Start = Timing_Start & A.StringProvider.GetString(1320) & CStr(nudFromMinutes.Value)
                 End If
-                If Decimal.Compare(nudMilliseconds.Value, CDec(A.ValueProvider.ReadInt32(1544))) < A.ValueProvider.ReadInt32(1548) Then
-                    Timing_Start = Timing_Start & A.StringProvider.GetString(11306) & CStr(nudMilliseconds.Value)
+                If Decimal.Compare(nudFromSeconds.Value, CDec(A.ValueProvider.ReadInt32(1544))) < A.ValueProvider.ReadInt32(1548) Then
+                    Timing_Start = Timing_Start & A.StringProvider.GetString(11306) & CStr(nudFromSeconds.Value)
                 Else
-                    Timing_Start = Timing_Start & A.StringProvider.GetString(1320) & CStr(nudMilliseconds.Value)
+                    Timing_Start = Timing_Start & A.StringProvider.GetString(1320) & CStr(nudFromSeconds.Value)
                 End If
 
                 ' A Value outside the control's Minimum to Maximum range throws
                 ' ArgumentOutOfRangeException.
-                nudMilliseconds.Value = CDec(CDbl(nudMilliseconds.Value) + A.ValueProvider.ReadDouble(1552))
-                If Decimal.Compare(nudMinutes.Value, CDec(A.ValueProvider.ReadInt32(1560))) < A.ValueProvider.ReadInt32(1564) Then
-                    Timing_end = A.StringProvider.GetString(11303) & CStr(nudMinutes.Value)
+                nudFromSeconds.Value = CDec(CDbl(nudFromSeconds.Value) + A.ValueProvider.ReadDouble(1552))
+                If Decimal.Compare(nudFromHours.Value, CDec(A.ValueProvider.ReadInt32(1560))) < A.ValueProvider.ReadInt32(1564) Then
+                    Timing_end = A.StringProvider.GetString(11303) & CStr(nudFromHours.Value)
                 Else
-                    Timing_end = CStr(nudMinutes.Value)
+                    Timing_end = CStr(nudFromHours.Value)
                 End If
-                If Decimal.Compare(nudSeconds.Value, CDec(A.ValueProvider.ReadInt32(1568))) < A.ValueProvider.ReadInt32(1572) Then
-                    Timing_end = Timing_end & A.StringProvider.GetString(11306) & CStr(nudSeconds.Value)
+                If Decimal.Compare(nudFromMinutes.Value, CDec(A.ValueProvider.ReadInt32(1568))) < A.ValueProvider.ReadInt32(1572) Then
+                    Timing_end = Timing_end & A.StringProvider.GetString(11306) & CStr(nudFromMinutes.Value)
                 Else
-                    Timing_end = Timing_end & A.StringProvider.GetString(1320) & CStr(nudSeconds.Value)
+                    Timing_end = Timing_end & A.StringProvider.GetString(1320) & CStr(nudFromMinutes.Value)
                 End If
-                If Decimal.Compare(nudMilliseconds.Value, CDec(A.ValueProvider.ReadInt32(1576))) < A.ValueProvider.ReadInt32(1580) Then
-                    Timing_end = Timing_end & A.StringProvider.GetString(1320) & Format(nudMilliseconds.Value, A.StringProvider.GetString(11311))
+                If Decimal.Compare(nudFromSeconds.Value, CDec(A.ValueProvider.ReadInt32(1576))) < A.ValueProvider.ReadInt32(1580) Then
+                    Timing_end = Timing_end & A.StringProvider.GetString(1320) & Format(nudFromSeconds.Value, A.StringProvider.GetString(11311))
                 Else
-                    Timing_end = Timing_end & A.StringProvider.GetString(1320) & Format(nudMilliseconds.Value, A.StringProvider.GetString(11311))
+                    Timing_end = Timing_end & A.StringProvider.GetString(1320) & Format(nudFromSeconds.Value, A.StringProvider.GetString(11311))
                 End If
 
                 ClickedRow.Cells.Item(A.StringProvider.GetString(1309)).Value = FormatTimeCode(ParseFourPartKey(Timing_Start))
                 ClickedRow.Cells.Item(A.StringProvider.GetString(1323)).Value = FormatTimeCode(ParseFourPartKey(Timing_end))
                 ' This puts the row back to the grid's default height.
-                ClickedRow.Height = g_main.DefaultRow.Height
+                ClickedRow.Height = gridControl.DefaultRow.Height
                 ClickedRow.Cells.Item(A.StringProvider.GetString(1309)).Selected = A.ValueProvider.ReadInt32(1584) <> 0
                 SpliterUI.Dispose()
-                g_main.CurCell.EnsureVisible()
-                g_main.PerformAction(CType(A.ValueProvider.ReadInt32(1588), iGActions))
+                gridControl.CurCell.EnsureVisible()
+                gridControl.PerformAction(CType(A.ValueProvider.ReadInt32(1588), iGActions))
 
             Catch ex As Exception
             End Try

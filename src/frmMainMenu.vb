@@ -19,17 +19,17 @@ Partial Public Class frmMainMenu
     Friend WithEvents tabControl1 As TabControl
     Friend WithEvents tabPage1 As TabPage
     Friend WithEvents openFileDialog1 As OpenFileDialog
-    Friend WithEvents textBox1 As TextBox
+    Friend WithEvents txtTranslation As TextBox
     Friend WithEvents btnAfter As Button
     Friend WithEvents btnSave As Button
     Friend WithEvents btnBefore As Button
-    Friend WithEvents numericUpDown3 As NumericUpDown
-    Friend WithEvents numericUpDown2 As NumericUpDown
-    Friend WithEvents numericUpDown1 As NumericUpDown
+    Friend WithEvents nudFromSeconds As NumericUpDown
+    Friend WithEvents nudFromMinutes As NumericUpDown
+    Friend WithEvents nudFromHours As NumericUpDown
     Friend WithEvents label1 As Label
-    Friend WithEvents numericUpDown6 As NumericUpDown
-    Friend WithEvents numericUpDown5 As NumericUpDown
-    Friend WithEvents numericUpDown4 As NumericUpDown
+    Friend WithEvents nudToSeconds As NumericUpDown
+    Friend WithEvents nudToMinutes As NumericUpDown
+    Friend WithEvents nudToHours As NumericUpDown
     Friend WithEvents label6 As Label
     Friend WithEvents label4 As Label
     Friend WithEvents label3 As Label
@@ -110,5 +110,15 @@ Partial Public Class frmMainMenu
             clsFrmMain.SetTimes(Me)
         Catch ex As Exception
         End Try
+    End Sub
+
+    Private Sub OnExitClick(sender As Object, e As EventArgs)
+        Me.Close()
+    End Sub
+
+    ''' <summary>Opens the media player beside this window; it reads this form's grid.</summary>
+    Private Sub OnRealTimeSyncClick(sender As Object, e As EventArgs)
+        frmMediaPlayer.Location = New Point(Me.Right, Me.Top)
+        frmMediaPlayer.Show()
     End Sub
 End Class

@@ -14,10 +14,10 @@ Public Class frmMediaPlayer
 
     Private Sub PopulateSubList()
         subtitleCues.Clear()
-        For Each row As iGRow In frmMain.igSubs.Rows
-            Dim startText As String = row.Cells(2).Text
-            Dim endText As String = row.Cells(3).Text
-            Dim subText As String = row.Cells(6).Text
+        For Each row As iGRow In frmMainMenu.gridControl.Rows
+            Dim startText As String = row.Cells(1).Text
+            Dim endText As String = row.Cells(2).Text
+            Dim subText As String = row.Cells(4).Text
             ' Row holds the grid index used to select the row during playback, so this list must
             ' be rebuilt whenever grid rows are added, removed or reordered.
             subtitleCues.Add(New SubtitleCue With {.StartTime = ParseTime(startText), .EndTime = ParseTime(endText), .Text = subText, .Row = row.Index})
@@ -160,6 +160,11 @@ Public Class frmMediaPlayer
         End If
     End Sub
 
+    ''' <summary>Reports the exception just caught on the debug output.</summary>
+    Private Sub ExceptionHandler()
+        Debug.WriteLine(String.Format("{0}: {1}", Err.Number, Err.Description))
+    End Sub
+
     Private Function MillisecondsToRealTimeDuration(ByVal ms As Long) As String
         Dim ts As TimeSpan = TimeSpan.FromMilliseconds(ms)
         Return String.Format("Current: {0:D2}:{1:D2}:{2:D2},{3:D3}", ts.Hours, ts.Minutes, ts.Seconds, ts.Milliseconds)
@@ -221,7 +226,7 @@ Public Class frmMediaPlayer
         Dim cue As SubtitleCue = subtitleCues.FirstOrDefault(Function(s) position >= s.StartTime AndAlso position <= s.EndTime)
         If cue.StartTime > 0 AndAlso cue.EndTime > 0 Then
             lblSubtitle.Text = cue.Text
-            frmMain.igSubs.Rows(cue.Row).Selected = True
+            frmMainMenu.gridControl.Rows(cue.Row).Selected = True
         Else
             lblSubtitle.Text = ""
         End If

@@ -4,6 +4,7 @@ Imports TenTec.Windows.iGridLib
 
 
 Public Class sub_spliter
+    Inherits System.ComponentModel.Component
 
     Private Function DetectUTF8(sFile As String) As Encoding
         'To detect utf-8 encoding without BOM
@@ -171,24 +172,24 @@ Public Class sub_spliter
     Public Sub Empty_Lines_Remover()
 
 
-        Dim count As String = CStr(Main_Form.Master_Grid.Rows.Count)
+        Dim count As String = CStr(frmMainMenu.gridControl.Rows.Count)
         Dim total As Integer = 0
-        Main_Form.Progress_Bar.Value = 0
+        frmMainMenu.progressBar1.Value = 0
 
         total = 0
-        count = CStr(Main_Form.Master_Grid.Rows.Count)
-        Main_Form.Status_Label.Text = "Removing Empty Lines..."
-        Main_Form.Progress_Bar.Refresh()
-        Main_Form.Status_Label.Refresh()
+        count = CStr(frmMainMenu.gridControl.Rows.Count)
+        frmMainMenu.actionLabel.Text = "Removing Empty Lines..."
+        frmMainMenu.progressBar1.Refresh()
+        frmMainMenu.actionLabel.Refresh()
 
         Dim list As New ArrayList()
         list.Clear()
-        For i As Integer = 0 To Main_Form.Master_Grid.Rows.Count - 1
+        For i As Integer = 0 To frmMainMenu.gridControl.Rows.Count - 1
             Try
-                If String.IsNullOrEmpty(Main_Form.Master_Grid.Cells(i, 4).Value.ToString) Then
+                If String.IsNullOrEmpty(frmMainMenu.gridControl.Cells(i, 4).Value.ToString) Then
                     list.Add(i)
 
-                ElseIf Replace(Replace(CStr(Main_Form.Master_Grid.Cells(i, 4).Value), vbTab, ""), " ", "") = "" Then
+                ElseIf Replace(Replace(CStr(frmMainMenu.gridControl.Cells(i, 4).Value), vbTab, ""), " ", "") = "" Then
                     list.Add(i)
 
                 End If
@@ -198,10 +199,10 @@ Public Class sub_spliter
             total += 1
             Try
                 ' For example, 50 of 200 rows gives a value of 25.
-                Main_Form.Progress_Bar.Value = CInt(Math.Round(total * 100 / CDbl(count), 0))
+                frmMainMenu.progressBar1.Value = CInt(Math.Round(total * 100 / CDbl(count), 0))
             Catch ex As Exception
             End Try
-            Main_Form.Progress_Bar.Refresh()
+            frmMainMenu.progressBar1.Refresh()
 
         Next
         'use a sorted list from greater number to minor to avoid error reached the end of list.
@@ -209,28 +210,28 @@ Public Class sub_spliter
 
 
         total = 0
-        Main_Form.Progress_Bar.Value = 0
+        frmMainMenu.progressBar1.Value = 0
         count = CStr(list.Count)
-        Main_Form.Status_Label.Text = "Removing Empty Lines..."
-        Main_Form.Progress_Bar.Refresh()
-        Main_Form.Status_Label.Refresh()
+        frmMainMenu.actionLabel.Text = "Removing Empty Lines..."
+        frmMainMenu.progressBar1.Refresh()
+        frmMainMenu.actionLabel.Refresh()
         For i = 0 To list.Count - 1 Step 1
 
             Dim idx As Integer = CInt(list(i))
-            Main_Form.Master_Grid.Rows.RemoveAt(idx)
+            frmMainMenu.gridControl.Rows.RemoveAt(idx)
 
             total += 1
             Try
-                Main_Form.Progress_Bar.Value = CInt(Math.Round(total * 100 / CDbl(count), 0))
+                frmMainMenu.progressBar1.Value = CInt(Math.Round(total * 100 / CDbl(count), 0))
             Catch ex As Exception
             End Try
-            Main_Form.Progress_Bar.Refresh()
+            frmMainMenu.progressBar1.Refresh()
         Next
     End Sub
     Public Sub Fix_Lines()
         Try
-            For i As Integer = 0 To Main_Form.Master_Grid.Rows.Count - 1
-                Main_Form.Master_Grid.Cells(i, "C56ce2d977494945334f790c45079654").Value = i + 1
+            For i As Integer = 0 To frmMainMenu.gridControl.Rows.Count - 1
+                frmMainMenu.gridControl.Cells(i, "C56ce2d977494945334f790c45079654").Value = i + 1
             Next
         Catch ex As Exception
         End Try
@@ -240,12 +241,12 @@ Public Class sub_spliter
         ' The index only toggles between two values: rows 0, 2, 4… get Ivory and the odd rows get
         ' Gainsboro.
         Dim index As Integer = 725
-        For i = 0 To Main_Form.Master_Grid.Rows.Count - 1
+        For i = 0 To frmMainMenu.gridControl.Rows.Count - 1
             If index = 725 Then
-                Main_Form.Master_Grid.Rows(i).CellStyle.BackColor = System.Drawing.Color.Ivory
+                frmMainMenu.gridControl.Rows(i).CellStyle.BackColor = System.Drawing.Color.Ivory
                 index = 10773
             Else
-                Main_Form.Master_Grid.Rows(i).CellStyle.BackColor = System.Drawing.Color.Gainsboro
+                frmMainMenu.gridControl.Rows(i).CellStyle.BackColor = System.Drawing.Color.Gainsboro
                 index = 725
             End If
         Next
@@ -257,8 +258,8 @@ Public Class sub_spliter
     Public Function Count_AdSubs() As Integer
         Dim adsubs As Integer = 0
         Try
-            For i As Integer = 0 To Main_Form.Master_Grid.Rows.Count - 1
-                If Main_Form.Master_Grid.Rows(i).CellStyle.BackColor = System.Drawing.Color.Yellow Then
+            For i As Integer = 0 To frmMainMenu.gridControl.Rows.Count - 1
+                If frmMainMenu.gridControl.Rows(i).CellStyle.BackColor = System.Drawing.Color.Yellow Then
                     adsubs += 1
 
                 End If
