@@ -74,9 +74,9 @@ Public Class frmAdRemover
     Private Sub dbAds_KeyDown(sender As Object, e As KeyEventArgs) Handles dbAds.KeyDown
         If e.KeyCode = Keys.Delete Then
             If MessageBox.Show("Delete the selected rule?", "Ad Remover", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-                ' On a bound grid, removing the row also removes its table row, so the deletion is
+                ' Removing through the binding source also removes its table row, so the deletion is
                 ' saved when the form closes.
-                If dbAds.CurrentRow IsNot Nothing Then dbAds.Rows.RemoveAt(dbAds.CurrentRow.Index)
+                If dbAds.CurrentRow IsNot Nothing Then AdsBindingSource.RemoveAt(dbAds.CurrentRow.Index)
             End If
         End If
     End Sub

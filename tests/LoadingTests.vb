@@ -42,4 +42,63 @@ Public Class LoadingTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub LoadingReadsEncodingsReplacesRowsAndSkipsAMissingFile()
+        Run(Sub()
+                Load(WriteSrt(Sample, Encoding.UTF8))
+                Dim cue As String = "1" & vbCrLf & "00:00:01,000 --> 00:00:02,000" & vbCrLf & "Crème brûlée, é" & vbCrLf
+                Dim form As frmMainMenu = Load(WriteSrt(cue, New UTF8Encoding(False)))
+                Assert.Equal(1, form.gridControl.Rows.Count)
+                Assert.Equal("Crème brûlée, é", form.gridControl.Cells(0, 4).Text)
+                Dim path As String = WriteSrt(cue, Encoding.GetEncoding(1252))
+                Load(path)
+                Assert.Equal("Crème brûlée, é", form.gridControl.Cells(0, 4).Text)
+
+                Load(path & ".missing")
+                Assert.Equal("File: " & path, form.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveEmptySubsRemovesBlankRowsAndShowsProgress()
+        Run(Sub()
+                Dim cues As String = String.Concat({"Keep", " " & vbTab & " ", "", vbTab, "Also"}.Select(
+                    Function(t, i) $"{i + 1}{vbCrLf}00:00:0{i},000 --> 00:00:0{i},500{vbCrLf}{t}{vbCrLf}{vbCrLf}"))
+                Dim form As frmMainMenu = Load(WriteSrt(cues, Encoding.UTF8))
+                Assert.Equal(5, form.gridControl.Rows.Count)
+                form.removeEmptySubsToolStripMenuItem.PerformClick()
+                Assert.Equal({"Keep", "Also"}, form.gridControl.Rows.Cast(Of iGRow)().Select(Function(r) r.Cells(4).Text).ToArray())
+                Assert.Equal(100, form.progressBar1.Value)
+                Assert.Equal("Removing Empty Lines...", form.actionLabel.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SplitterRules()
+        Run(Sub()
+                Dim spliter As New sub_spliter
+                ' Split_Array splits on CRLF only and keeps a blank line as a tab.
+                Assert.Equal({"a", vbTab, "b" & vbLf & "c"}, spliter.Split_Array("a" & vbCrLf & vbCrLf & "b" & vbLf & "c" & vbCrLf).ToArray())
+
+                ' A number opens a cue only as the first row or as the last number plus one; the last
+                ' cue keeps its text with no blank line after it.
+                Dim table As DataTable = spliter.Splitter(WriteSrt("1" & vbCrLf & "00:00:01,000 --> 00:00:02,000" & vbCrLf & "One" & vbCrLf & vbCrLf &
+                    "2" & vbCrLf & "00:00:03,000 --> 00:00:04,000" & vbCrLf & "12" & vbCrLf & "1" & vbCrLf & vbCrLf &
+                    "3" & vbCrLf & "00:00:05,000 --> 00:00:06,000" & vbCrLf & "Last", Encoding.UTF8))
+                Assert.Equal({"One", "12 1", "Last"}, table.Rows.Cast(Of DataRow)().Select(Function(r) r(4).ToString()).ToArray())
+                Assert.Equal({"1", "2", "3"}, table.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray())
+
+                ' Fix_Lines renumbers from 1; Count_AdSubs counts only Yellow rows, which Color_Rows repaints.
+                Dim grid As iGrid = Load(WriteSrt(Sample, Encoding.UTF8)).gridControl
+                grid.Rows.RemoveAt(0)
+                spliter.Fix_Lines()
+                Assert.Equal({"1", "2"}, {grid.Cells(0, 0).Text, grid.Cells(1, 0).Text})
+                grid.Rows(1).CellStyle.BackColor = Color.Yellow
+                Assert.Equal(1, spliter.Count_AdSubs())
+                spliter.Color_Rows()
+                Assert.Equal({Color.Ivory, Color.Gainsboro}, {grid.Rows(0).CellStyle.BackColor, grid.Rows(1).CellStyle.BackColor})
+                Assert.Equal(0, spliter.Count_AdSubs())
+            End Sub)
+    End Sub
+
 End Class
