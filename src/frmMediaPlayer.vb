@@ -127,10 +127,10 @@ Public Class frmMediaPlayer
         ' lblSubtitle.
         _mediaPlayer.SetSpu(-1)
         Dim timer As Long = _mediaPlayer.Time
+        StartBackgroundWorker()
         ' An empty track list means the tracks have not been read yet. The timer keeps ticking
         ' until this succeeds, then stops itself below.
         If txtLang.Items.Count = 0 Then
-            StartBackgroundWorker()
             _mediaPlayer.SetSpu(-1)
             ' The track bar works in milliseconds, matching MediaPlayer.Time.
             trBar.Maximum = CInt(_mediaPlayer.Length)
@@ -189,7 +189,7 @@ Public Class frmMediaPlayer
             Else
                 btnPlayPause.Text = "Pause"
                 _mediaPlayer.Play()
-                StartBackgroundWorker()
+                Timer1.Start()
             End If
         Catch ex As Exception
             ExceptionHandler()

@@ -44,7 +44,6 @@ Public Class FindAndAdRulesTests
 
     Private Shared Function MainForm() As frmMainMenu
         failure = Nothing
-        Subtitle_Editor.My.MyProject.Forms.frmAdRemover = Nothing
         Dim form As frmMainMenu = Subtitle_Editor.My.MyProject.Forms.frmMainMenu
         form.Show()
         Return form
@@ -112,6 +111,7 @@ Public Class FindAndAdRulesTests
                 WhenOpened(Sub(f) shown = Rules(f))
                 form.addContentToolStripMenuItem.PerformClick()
                 Assert.Equal({"Subs by Team", "Synced by Bob"}, shown)
+                Subtitle_Editor.My.MyProject.Forms.frmAdRemover = Nothing
             End Sub)
     End Sub
 
@@ -135,6 +135,7 @@ Public Class FindAndAdRulesTests
                 If failure IsNot Nothing Then Throw failure
                 Assert.Equal("Please enter a rule.", said)
                 Assert.Equal("www.ads.com" & vbCrLf, Settings.GetSetting("AdRemover", "tb_ads", ""))
+                Subtitle_Editor.My.MyProject.Forms.frmAdRemover = Nothing
             End Sub)
     End Sub
 
