@@ -75,7 +75,7 @@ Partial Public Class frmMainMenu
 
             Try
 
-                ' IsSeeking is True only for the duration of the time assignment.
+                ' _isScrubbing is True only for the duration of the time assignment.
                 frmMediaPlayer._isScrubbing = True
                 frmMediaPlayer._mediaPlayer.Time = frmMediaPlayer.ParseTime(gridControl.CurRow.Cells("Cbd826e3b9f97ad3432d76c5fd164177d").Text)
                 frmMediaPlayer._isScrubbing = False
