@@ -26,6 +26,18 @@ Public Class MediaPlayerTests
         Return Subtitle_Editor.My.MyProject.Forms.frmMediaPlayer
     End Function
 
+    ''' <summary>Runs the steps with the player open, and closes it after them.</summary>
+    Private Shared Sub WithPlayer(steps As Action(Of frmMediaPlayer))
+        Run(Sub()
+                Dim player As frmMediaPlayer = Open()
+                Try
+                    steps(player)
+                Finally
+                    player.Close()
+                End Try
+            End Sub)
+    End Sub
+
     ''' <summary>Drops the clip on the player and waits until it plays.</summary>
     Private Shared Sub Drop(player As frmMediaPlayer)
         Raise(player, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {Clip}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
@@ -39,87 +51,67 @@ Public Class MediaPlayerTests
 
     <Fact>
     Public Sub RealTimeSyncOpensThePlayerBesideTheMainWindow()
-        Run(Sub()
-                Dim player As frmMediaPlayer = Open()
-                Try
-                    Dim form As frmMainMenu = Subtitle_Editor.My.MyProject.Forms.frmMainMenu
-                    Assert.True(player.Visible)
-                    Assert.Equal(New Point(form.Right, form.Top), player.Location)
-                    Assert.NotNull(player._mediaPlayer)
-                    Assert.Equal("Current: 00:00:00", player.lblCurrentTime.Text)
-                Finally
-                    player.Close()
-                End Try
-            End Sub)
+        WithPlayer(Sub(player)
+                       Dim form As frmMainMenu = Subtitle_Editor.My.MyProject.Forms.frmMainMenu
+                       Assert.True(player.Visible)
+                       Assert.Equal(New Point(form.Right, form.Top), player.Location)
+                       Assert.NotNull(player._mediaPlayer)
+                       Assert.Equal("Current: 00:00:00", player.lblCurrentTime.Text)
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub ADroppedVideoPlaysPausesAndShowsItsTracksAndPosition()
-        Run(Sub()
-                Dim player As frmMediaPlayer = Open()
-                Try
-                    Drop(player)
-                    WaitFor(Function() player.txtLang.Items.Count > 0 AndAlso Shown(player) > 500, "tracks and position")
-                    Assert.Contains(player.txtLang.Items.Cast(Of KeyValuePair(Of String, Integer))(), Function(t) t.Key.Contains("English"))
-                    Assert.Equal(8000, player.trBar.Maximum)
-                    Assert.InRange(player.trBar.Value, 1, 8000)
-                    Assert.Matches("^Current: 00:00:0\d,\d{3}$", player.lblCurrentTime.Text)
+        WithPlayer(Sub(player)
+                       Drop(player)
+                       WaitFor(Function() player.txtLang.Items.Count > 0 AndAlso Shown(player) > 500, "tracks and position")
+                       Assert.Contains(player.txtLang.Items.Cast(Of KeyValuePair(Of String, Integer))(), Function(t) t.Key.Contains("English"))
+                       Assert.Equal(8000, player.trBar.Maximum)
+                       Assert.InRange(player.trBar.Value, 1, 8000)
+                       Assert.Matches("^Current: 00:00:0\d,\d{3}$", player.lblCurrentTime.Text)
 
-                    player.btnPlayPause.PerformClick()
-                    WaitFor(Function() player._mediaPlayer.State = VLCState.Paused, "paused")
-                    Assert.Equal("Play", player.btnPlayPause.Text)
-                    Dim paused As Long = Shown(player)
-                    player.btnPlayPause.PerformClick()
-                    Assert.Equal("Pause", player.btnPlayPause.Text)
-                    ' The position goes on following playback after Play.
-                    WaitFor(Function() Shown(player) > paused + 300 AndAlso player.trBar.Value > paused + 300, "position after Play")
-                Finally
-                    player.Close()
-                End Try
-            End Sub)
+                       player.btnPlayPause.PerformClick()
+                       WaitFor(Function() player._mediaPlayer.State = VLCState.Paused, "paused")
+                       Assert.Equal("Play", player.btnPlayPause.Text)
+                       Dim paused As Long = Shown(player)
+                       player.btnPlayPause.PerformClick()
+                       Assert.Equal("Pause", player.btnPlayPause.Text)
+                       ' The position goes on following playback after Play.
+                       WaitFor(Function() Shown(player) > paused + 300 AndAlso player.trBar.Value > paused + 300, "position after Play")
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub TheCueAtThePlayingTimeShowsAndSRebuildsTheCues()
-        Run(Sub()
-                Dim player As frmMediaPlayer = Open()
-                Dim grid As iGrid = Subtitle_Editor.My.MyProject.Forms.frmMainMenu.gridControl
-                Try
-                    grid.CurRow = grid.Rows(1)
-                    Drop(player)
-                    WaitFor(Function() player.lblSubtitle.Text <> "", "first cue")
-                    Assert.Equal("First", player.lblSubtitle.Text)
-                    Assert.Equal(0, grid.CurRow.Index)
+        WithPlayer(Sub(player)
+                       Dim grid As iGrid = Subtitle_Editor.My.MyProject.Forms.frmMainMenu.gridControl
+                       grid.CurRow = grid.Rows(1)
+                       Drop(player)
+                       WaitFor(Function() player.lblSubtitle.Text <> "", "first cue")
+                       Assert.Equal("First", player.lblSubtitle.Text)
+                       Assert.Equal(0, grid.CurRow.Index)
 
-                    WaitFor(Function() Shown(player) > 3000, "the gap between the cues")
-                    Assert.Equal("", player.lblSubtitle.Text)
-                    grid.Cells(1, 4).Value = "Changed"
-                    player.btnRefreshSubs.PerformClick()
-                    WaitFor(Function() player.lblSubtitle.Text <> "", "second cue")
-                    Assert.Equal("Changed", player.lblSubtitle.Text)
-                    Assert.Equal(1, grid.CurRow.Index)
-                Finally
-                    player.Close()
-                End Try
-            End Sub)
+                       WaitFor(Function() Shown(player) > 3000, "the gap between the cues")
+                       Assert.Equal("", player.lblSubtitle.Text)
+                       grid.Cells(1, 4).Value = "Changed"
+                       player.btnRefreshSubs.PerformClick()
+                       WaitFor(Function() player.lblSubtitle.Text <> "", "second cue")
+                       Assert.Equal("Changed", player.lblSubtitle.Text)
+                       Assert.Equal(1, grid.CurRow.Index)
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub DoubleClickingARowMovesPlaybackToItsStart()
-        Run(Sub()
-                Dim player As frmMediaPlayer = Open()
-                Dim grid As iGrid = Subtitle_Editor.My.MyProject.Forms.frmMainMenu.gridControl
-                Try
-                    Drop(player)
-                    grid.CurRow = grid.Rows(1)
-                    Raise(grid.Controls(0), "OnCellDoubleClick", New DataGridViewCellEventArgs(4, 1))
-                    WaitFor(Function() player.lblSubtitle.Text <> "", "a cue")
-                    Assert.Equal("Second", player.lblSubtitle.Text)
-                    Assert.InRange(Shown(player), 4000, 6000)
-                Finally
-                    player.Close()
-                End Try
-            End Sub)
+        WithPlayer(Sub(player)
+                       Dim grid As iGrid = Subtitle_Editor.My.MyProject.Forms.frmMainMenu.gridControl
+                       Drop(player)
+                       grid.CurRow = grid.Rows(1)
+                       Raise(grid.Controls(0), "OnCellDoubleClick", New DataGridViewCellEventArgs(4, 1))
+                       WaitFor(Function() player.lblSubtitle.Text <> "", "a cue")
+                       Assert.Equal("Second", player.lblSubtitle.Text)
+                       Assert.InRange(Shown(player), 4000, 6000)
+                   End Sub)
     End Sub
 
 End Class
