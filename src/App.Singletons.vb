@@ -53,7 +53,7 @@ Namespace Global.App.Singletons
         Public ReadOnly SingletonHolder1202 As New CallHolder(Sub(x) x(0).Enabled = x(1))
         Public ReadOnly SingletonHolder071 As New CallHolder(Function(x) DirectCast(x(0), Form).Text)
         Public ReadOnly SingletonHolder112 As New CallHolder(Sub(x) x(0).Refresh())
-        Public ReadOnly Holder31 As New CallHolder(Function(x) DirectCast(x(0), Subtitle_Editor.frmMainMenu).gridControl)
+        Public ReadOnly Holder31 As CallHolder = Subtitle_Editor.A.SubtitleSource
         Public ReadOnly InstanceHolder097 As New CallHolder(Sub(x) x(0).Focus())
 
         ' File dialogs and forms
@@ -69,14 +69,14 @@ Namespace Global.App.Singletons
         ' Messages and links
         Public ReadOnly SingletonHolder030 As New CallHolder(Function(x) MessageBox.Show(CStr(x(0)), CStr(x(1)), CType(x(2), MessageBoxButtons), CType(x(3), MessageBoxIcon)))
         Public ReadOnly DialogHolder As New CallHolder(Function(x) MessageBox.Show(CStr(x(0))))
-        Public ReadOnly MessageHolder As New CallHolder(Function(x) MessageBox.Show(CStr(x(0))))
+        Public ReadOnly MessageHolder As CallHolder = DialogHolder
         Public ReadOnly SingletonHolder1242 As New CallHolder(Function(x) Process.Start(CStr(x(0))))
-        Public ReadOnly Holder58 As New CallHolder(Function(x) Process.Start(CStr(x(0))))
+        Public ReadOnly Holder58 As CallHolder = SingletonHolder1242
 
         ' Strings and numbers
         Public ReadOnly Holder20 As New CallHolder(Function(x) x(0).ToString())
         Public ReadOnly Holder137 As New CallHolder(Function(x) CStr(x(0)))
-        Public ReadOnly InstanceHolder0142 As New CallHolder(Function(x) CStr(x(0)))
+        Public ReadOnly InstanceHolder0142 As CallHolder = Holder137
         Public ReadOnly InstanceHolder1262 As New CallHolder(Function(x) CDbl(x(0)))
         Public ReadOnly SingletonHolder0902 As New CallHolder(Function(x) String.Compare(CStr(x(0)), CStr(x(1)), CBool(x(2))))
         Public ReadOnly SentinelQuartz As New CallHolder(Function(x) Replace(CStr(x(0)), CStr(x(1)), CStr(x(2)), CInt(x(3)), CInt(x(4)), CType(x(5), CompareMethod)))
@@ -88,7 +88,7 @@ Namespace Global.App.Singletons
         Public ReadOnly Holder135 As New CallHolder(Function(x) New ArrayList())
         Public ReadOnly Holder91 As New CallHolder(Sub(x) x(0).Clear())
         Public ReadOnly ItemCounter As New CallHolder(Function(x) x(0).Count)
-        Public ReadOnly ListCountHolder As New CallHolder(Function(x) x(0).Count)
+        Public ReadOnly ListCountHolder As CallHolder = ItemCounter
         Public ReadOnly SingletonHolder063 As New CallHolder(Function(x) x(0)(x(1)))
 
         ' The splitter
@@ -100,17 +100,17 @@ Namespace Global.App.Singletons
         Public ReadOnly SingletonHolder148 As New CallHolder(Function(x) x(0).Count_AdSubs())
 
         ' Grid rows, cells and colours
-        Public ReadOnly InstanceHolder0762 As New CallHolder(Function(x) x(0)(x(1)))
-        Public ReadOnly InstanceHolder1472 As New CallHolder(Function(x) x(0)(x(1), x(2)))
+        Public ReadOnly InstanceHolder0762 As CallHolder = SingletonHolder063
+        Public ReadOnly InstanceHolder1472 As CallHolder = Subtitle_Editor.A.LineAccessor
         Public ReadOnly InstanceHolder052 As New CallHolder(Function(x) x(0).Text)
         Public ReadOnly Holder15 As New CallHolder(Sub(x) x(0).Value = x(1))
         Public ReadOnly CellValueHolder As New CallHolder(Function(x) x(0).CellStyle)
-        Public ReadOnly StyleHolder As New CallHolder(Function(x) x(0).CellStyle)
+        Public ReadOnly StyleHolder As CallHolder = CellValueHolder
         Public ReadOnly SingletonHolder0562 As New CallHolder(Function(x) x(0).BackColor)
         Public ReadOnly InstanceHolder0322 As New CallHolder(Sub(x) x(0).BackColor = x(1))
         Public ReadOnly InstanceHolder076 As New CallHolder(Function(x) Color.Yellow)
         Public ReadOnly Holder37 As New CallHolder(Function(x) CType(x(0), Color) = CType(x(1), Color))
-        Public ReadOnly Holder18 As New CallHolder(Sub(x) x(0).Clear())
+        Public ReadOnly Holder18 As CallHolder = Holder91
         Public ReadOnly SingletonHolder041 As New CallHolder(Sub(x)
                                                                  For Each record As DataRow In DirectCast(x(1), DataTable).Rows
                                                                      Dim row As Object = x(0).Rows.Add()
