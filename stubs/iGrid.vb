@@ -1,5 +1,6 @@
 ' Stand-in for the TenTec iGrid control, which no package registry serves: a small working grid with
-' only the members the editor calls. It keeps its rows in a DataGridView inside it, which draws them.
+' only the members the editor calls. It keeps its rows in a DataGridView inside it, which draws them;
+' its cells are read-only to the user, as the editor edits times and text in its own fields.
 
 Namespace TenTec.Windows.iGridLib
 
@@ -11,7 +12,7 @@ Namespace TenTec.Windows.iGridLib
         Inherits Control
 
         Friend ReadOnly View As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False,
-            .AllowUserToDeleteRows = False, .RowHeadersVisible = False}
+            .AllowUserToDeleteRows = False, .RowHeadersVisible = False, .ReadOnly = True}
         Private _lastRow As DataGridViewRow
 
         Public Event CellDoubleClick As EventHandler(Of iGCellDoubleClickEventArgs)

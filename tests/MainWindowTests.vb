@@ -22,9 +22,14 @@ Public Class MainWindowTests
     Public Sub NumPad7DeletesTheCurrentRowAndCtrlCCopiesTheCell()
         Run(Sub()
                 Dim grid As iGrid = LoadSample().gridControl
-                grid.CurRow = grid.Rows(1)
-                Raise(grid, "OnKeyDown", New KeyEventArgs(Keys.NumPad7))
-                Assert.Equal({"Hello world", "Last"}, grid.Rows.Cast(Of iGRow)().Select(Function(r) r.Cells(4).Text).ToArray())
+                grid.Rows(1).Cells(2).Selected = True
+                ' The keystroke reaches the grid's inner view as the key's messages do: WM_KEYDOWN, then WM_CHAR.
+                Dim view As Control = grid.Controls(0)
+                Raise(view, "WndProc", Message.Create(view.Handle, &H100, New IntPtr(Keys.NumPad7), IntPtr.Zero))
+                Raise(view, "WndProc", Message.Create(view.Handle, &H102, New IntPtr(AscW("7"c)), IntPtr.Zero))
+                grid.CurRow = grid.Rows(0) ' leaving the row would commit an edit, had one started
+                Assert.Equal({"00:01:02,500 00:01:04,250 Hello world", "00:01:07,000 00:01:08,000 Last"},
+                             grid.Rows.Cast(Of iGRow)().Select(Function(r) r.Cells(1).Text & " " & r.Cells(2).Text & " " & r.Cells(4).Text).ToArray())
 
                 grid.Rows(1).Cells(4).Selected = True
                 Raise(grid, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.C))
