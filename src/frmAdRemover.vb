@@ -41,6 +41,8 @@ Public Class frmAdRemover
         If Replace(txtAd.Text, " ", "") = "" Then
             Dim result As DialogResult = MessageBox.Show("Please enter a rule.")
         Else
+            ' Saving the rules as they stand first keeps a rule deleted in this window deleted.
+            frmAdRemover_FormClosing(sender, Nothing)
             Dim tst As String = CStr(A.ApplicationState.Instance.Settings.GetSetting("AdRemover", "tb_ads", ""))
             If tst = "" Then
                 tst = txtAd.Text & vbCrLf

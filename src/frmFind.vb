@@ -28,10 +28,10 @@ Public Class frmFind
             ' There is no wrap-around, so once start passes the last row nothing is found.
             For i As Integer = start To [end] Step 1
                 ' Matching is case-sensitive, and empty search text matches every row.
-                If CStr(frmMainMenu.gridControl.Cells(i, "C2b6806f4dc80544010de26e0c5572f9f").Value).Contains(Me.txtFind.Text) Then
+                If frmMainMenu.gridControl.Cells(i, "C2b6806f4dc80544010de26e0c5572f9f").Text.Contains(Me.txtFind.Text) Then
                     frmMainMenu.gridControl.Cells(i, "C2b6806f4dc80544010de26e0c5572f9f").Selected = True
-                    ' Resumes one past the grid's current row, not one past i.
-                    curRow = frmMainMenu.gridControl.CurRow.Index + 1
+                    ' Resumes one past the matched row.
+                    curRow = i + 1
                     Return
                 End If
             Next

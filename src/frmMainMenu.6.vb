@@ -11,14 +11,6 @@ Partial Public Class frmMainMenu
                 ' swallows.
                 Dim ClickedRow As iGRow = gridControl.CurCell.Row
 
-                ' The cells are cleared before any time is built, so if anything below throws, the
-                ' empty Catch ends the method and the row stays blank.
-                ClickedRow.Cells.Item(A.StringProvider.GetString(11211)).Value = ""
-                ClickedRow.Cells.Item(A.StringProvider.GetString(1309)).Value = ""
-                ClickedRow.Cells.Item(A.StringProvider.GetString(1323)).Value = ""
-                ClickedRow.Cells.Item(A.StringProvider.GetString(1162)).Value = ""
-                ClickedRow.Cells.Item(A.StringProvider.GetString(11216)).Value = ""
-
                 Dim Timing_Start As String = ""
                 Dim Timing_end As String = ""
 
@@ -60,6 +52,13 @@ Partial Public Class frmMainMenu
                     Timing_end = Timing_end & A.StringProvider.GetString(1320) & Format(nudFromSeconds.Value, A.StringProvider.GetString(11311))
                 End If
 
+                ' The cells are cleared only once both times are built, so if anything above throws,
+                ' the row keeps its data.
+                ClickedRow.Cells.Item(A.StringProvider.GetString(11211)).Value = ""
+                ClickedRow.Cells.Item(A.StringProvider.GetString(1309)).Value = ""
+                ClickedRow.Cells.Item(A.StringProvider.GetString(1323)).Value = ""
+                ClickedRow.Cells.Item(A.StringProvider.GetString(1162)).Value = ""
+                ClickedRow.Cells.Item(A.StringProvider.GetString(11216)).Value = ""
                 ClickedRow.Cells.Item(A.StringProvider.GetString(1309)).Value = FormatTimeCode(ParseFourPartKey(Timing_Start))
                 ClickedRow.Cells.Item(A.StringProvider.GetString(1323)).Value = FormatTimeCode(ParseFourPartKey(Timing_end))
                 ' This puts the row back to the grid's default height.

@@ -66,6 +66,9 @@ Public Class frmMediaPlayer
                 tmp = New LibVLCSharp.Shared.Media(_libVLC, s2, FromType.FromPath)
                 btnPlayPause.Text = "Pause"
                 _mediaPlayer.Play(tmp)
+                tmp.Dispose()
+                ' The timer stops itself once a file's tracks are read; it reads this file's.
+                Timer1.Start()
                 ' Only the first existing dropped file is played.
                 Exit For
             End If
@@ -100,7 +103,7 @@ Public Class frmMediaPlayer
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
         Else
-            e.Effect = DragDropEffects.All
+            e.Effect = DragDropEffects.None
         End If
     End Sub
 
@@ -221,10 +224,10 @@ Public Class frmMediaPlayer
         Dim position As Long = CLng(e.UserState)
         lblCurrentTime.Text = MillisecondsToRealTimeDuration(position)
         ' FirstOrDefault returns a zeroed SubtitleCue when no cue covers the position, not
-        ' Nothing, because the type is a Structure. The check below treats zero start and end
-        ' times as "no cue".
+        ' Nothing, because the type is a Structure. The check below treats a zero end time as
+        ' "no cue"; a cue may start at zero.
         Dim cue As SubtitleCue = subtitleCues.FirstOrDefault(Function(s) position >= s.StartTime AndAlso position <= s.EndTime)
-        If cue.StartTime > 0 AndAlso cue.EndTime > 0 Then
+        If cue.StartTime >= 0 AndAlso cue.EndTime > 0 Then
             lblSubtitle.Text = cue.Text
             frmMainMenu.gridControl.Rows(cue.Row).Selected = True
         Else
@@ -235,8 +238,10 @@ Public Class frmMediaPlayer
             Dim newValue As Integer = CInt(position)
             If newValue >= 0 AndAlso newValue <= trBar.Maximum Then
                 ' While the user holds the mouse on the bar, playback progress must not move the
-                ' thumb.
+                ' thumb. isPlaying keeps TrBar_ValueChanged from seeking to the reported time.
+                isPlaying = True
                 If _isScrubbing = False Then trBar.Value = newValue
+                isPlaying = False
             End If
         End If
     End Sub

@@ -15,7 +15,7 @@ Public Class sub_spliter
         Using aFile As FileStream = File.Open(sFile, FileMode.Open, FileAccess.Read)
             Dim l As Integer = aFile.Read(byteArray, 0, 4408)
         End Using
-        If byteArray(0) = 239 AndAlso byteArray(1) = 188 Then Return System.Text.Encoding.UTF32
+        If byteArray(0) = 255 AndAlso byteArray(1) = 254 AndAlso byteArray(2) = 0 AndAlso byteArray(3) = 0 Then Return System.Text.Encoding.UTF32
         If byteArray(0) = 202 AndAlso byteArray(1) = 128 Then Return System.Text.Encoding.Unicode
         If byteArray(0) = 226 AndAlso byteArray(1) = 128 AndAlso byteArray(2) = 153 Then Return System.Text.Encoding.UTF8
 
@@ -97,6 +97,8 @@ Public Class sub_spliter
                     datatbl.Rows(datatbl.Rows.Count - 1)(1) = strings(0)
                     datatbl.Rows(datatbl.Rows.Count - 1)(2) = strings(2)
                 ElseIf Replace(CStr(Array_List(j)), vbTab, "") = "" Then
+                    ' A blank line before the first cue belongs to no cue.
+                    If datatbl.Rows.Count = 0 Then Continue For
                     datatbl.Rows(datatbl.Rows.Count - 1)(4) = Previousrow
                 ElseIf (j > 0 And IsNumeric(Array_List(j).ToString)) AndAlso (Array_List(j - 1) = "" And Array_List(j + 1) <> "") Then
                     Dim dr As DataRow = datatbl.Rows.Add()
@@ -186,7 +188,7 @@ Public Class sub_spliter
         list.Clear()
         For i As Integer = 0 To frmMainMenu.gridControl.Rows.Count - 1
             Try
-                If String.IsNullOrEmpty(frmMainMenu.gridControl.Cells(i, 4).Value.ToString) Then
+                If String.IsNullOrEmpty(frmMainMenu.gridControl.Cells(i, 4).Text) Then
                     list.Add(i)
 
                 ElseIf Replace(Replace(CStr(frmMainMenu.gridControl.Cells(i, 4).Value), vbTab, ""), " ", "") = "" Then

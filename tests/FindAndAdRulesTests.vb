@@ -99,18 +99,22 @@ Public Class FindAndAdRulesTests
                                           End Sub)
                                Raise(ads.dbAds, "OnKeyDown", New KeyEventArgs(Keys.Delete))
                                Assert.Equal({"Subs by Team", "Synced by Bob"}, Rules(ads))
+                               ' A rule added after a deletion does not bring the deleted rule back.
+                               ads.txtAd.Text = "Ripped by Ann"
+                               ads.btnAdd.PerformClick()
+                               Assert.Equal({"Subs by Team", "Synced by Bob", "Ripped by Ann"}, Rules(ads))
                            End Sub)
                 form.addContentToolStripMenuItem.PerformClick()
                 If failure IsNot Nothing Then Throw failure
                 Assert.Equal("Delete the selected rule?", asked)
-                Assert.Equal("Subs by Team" & vbCrLf & "Synced by Bob" & vbCrLf, Settings.GetSetting("AdRemover", "tb_ads", ""))
+                Assert.Equal("Subs by Team" & vbCrLf & "Synced by Bob" & vbCrLf & "Ripped by Ann" & vbCrLf, Settings.GetSetting("AdRemover", "tb_ads", ""))
 
                 ' A newly opened window shows the saved rules again.
                 Dim shown As String() = Nothing
                 Subtitle_Editor.My.MyProject.Forms.frmAdRemover = Nothing
                 WhenOpened(Sub(f) shown = Rules(f))
                 form.addContentToolStripMenuItem.PerformClick()
-                Assert.Equal({"Subs by Team", "Synced by Bob"}, shown)
+                Assert.Equal({"Subs by Team", "Synced by Bob", "Ripped by Ann"}, shown)
                 Subtitle_Editor.My.MyProject.Forms.frmAdRemover = Nothing
             End Sub)
     End Sub

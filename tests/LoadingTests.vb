@@ -87,6 +87,9 @@ Public Class LoadingTests
                     "3" & vbCrLf & "00:00:05,000 --> 00:00:06,000" & vbCrLf & "Last", Encoding.UTF8))
                 Assert.Equal({"One", "12 1", "Last"}, table.Rows.Cast(Of DataRow)().Select(Function(r) r(4).ToString()).ToArray())
                 Assert.Equal({"1", "2", "3"}, table.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray())
+                ' A blank line before the first cue belongs to no cue.
+                table = spliter.Splitter(WriteSrt(vbCrLf & "1" & vbCrLf & "00:00:01,000 --> 00:00:02,000" & vbCrLf & "One", Encoding.UTF8))
+                Assert.Equal({"1", "00:00:01,000", "00:00:02,000", "False", "One"}, table.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
 
                 ' Fix_Lines renumbers from 1; Count_AdSubs counts only Yellow rows, which Color_Rows repaints.
                 Dim grid As iGrid = Load(WriteSrt(Sample, Encoding.UTF8)).gridControl

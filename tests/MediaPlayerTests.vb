@@ -63,8 +63,16 @@ Public Class MediaPlayerTests
     <Fact>
     Public Sub ADroppedVideoPlaysPausesAndShowsItsTracksAndPosition()
         WithPlayer(Sub(player)
+                       ' A drag that carries no file is refused.
+                       Dim text As New DragEventArgs(New DataObject(DataFormats.Text, "not a file"), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+                       Raise(player, "OnDragEnter", text)
+                       Assert.Equal(DragDropEffects.None, text.Effect)
+
                        Drop(player)
-                       WaitFor(Function() player.txtLang.Items.Count > 0 AndAlso Shown(player) > 500, "tracks and position")
+                       WaitFor(Function() player.txtLang.Items.Count > 0 AndAlso Shown(player) > 2000, "tracks and position")
+                       ' A second file dropped once the first one's tracks are read is set up in the same way.
+                       Drop(player)
+                       WaitFor(Function() player.txtLang.Items.Count > 0 AndAlso Shown(player) < 2000 AndAlso Shown(player) > 500, "tracks and position of the second file")
                        Assert.Contains(player.txtLang.Items.Cast(Of KeyValuePair(Of String, Integer))(), Function(t) t.Key.Contains("English"))
                        Assert.Equal(8000, player.trBar.Maximum)
                        Assert.InRange(player.trBar.Value, 1, 8000)
@@ -74,6 +82,12 @@ Public Class MediaPlayerTests
                        WaitFor(Function() player._mediaPlayer.State = VLCState.Paused, "paused")
                        Assert.Equal("Play", player.btnPlayPause.Text)
                        Dim paused As Long = Shown(player)
+                       ' A progress report moves the thumb but does not seek the player.
+                       Pump(200)
+                       Dim at As Long = player._mediaPlayer.Time
+                       Raise(player.BackgroundWorker1, "OnProgressChanged", New ComponentModel.ProgressChangedEventArgs(0, at \ 2))
+                       Pump(300)
+                       Assert.Equal({at \ 2, at}, {CLng(player.trBar.Value), player._mediaPlayer.Time})
                        player.btnPlayPause.PerformClick()
                        Assert.Equal("Pause", player.btnPlayPause.Text)
                        ' The position goes on following playback after Play.
