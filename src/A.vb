@@ -1,5 +1,6 @@
-' What frmMainMenu.3, .4 and .6 reach through A: the hidden strings, values and links (kept hidden:
-' each throws, naming its id), the application's state with its settings, and the grid and Find calls.
+' What frmMainMenu.OpenAndSave, .Commands and .RetimeRow reach through A: the hidden strings, values
+' and links (kept hidden: each throws, naming its id), the application's state with its settings, and
+' the grid and Find calls.
 
 Public NotInheritable Class A
 

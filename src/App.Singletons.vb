@@ -1,10 +1,10 @@
-' The call layer frmMainMenu.3.vb and .4.vb go through: each holder stands for the one call its
-' site shows. Its arguments come as x(0), x(1) and so on; where only unattached handlers use a
-' holder, its arguments are late-bound.
+' The call layer frmMainMenu.OpenAndSave.vb and .Commands.vb go through: each holder stands for the
+' one call its site shows. Its arguments come as x(0), x(1) and so on; where only unattached handlers
+' use a holder, its arguments are late-bound.
 
 Namespace Global.App.Singletons
 
-    ''' <summary>One call under four names: .3 says Invoke or Execute, .4 Apply or Run.</summary>
+    ''' <summary>One call under four names: OpenAndSave says Invoke or Execute, Commands Apply or Run.</summary>
     Public Class CallHolder
         Private ReadOnly _call As Func(Of Object(), Object)
 
