@@ -28,8 +28,8 @@ Public Class frmFind
             ' There is no wrap-around, so once start passes the last row nothing is found.
             For i As Integer = start To [end] Step 1
                 ' Matching is case-sensitive, and empty search text matches every row.
-                If frmMainMenu.gridControl.Cells(i, "C2b6806f4dc80544010de26e0c5572f9f").Text.Contains(Me.txtFind.Text) Then
-                    frmMainMenu.gridControl.Cells(i, "C2b6806f4dc80544010de26e0c5572f9f").Selected = True
+                If frmMainMenu.gridControl.Cells(i, "Translation").Text.Contains(Me.txtFind.Text) Then
+                    frmMainMenu.gridControl.Cells(i, "Translation").Selected = True
                     ' Resumes one past the matched row.
                     curRow = i + 1
                     Return

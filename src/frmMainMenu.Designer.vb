@@ -195,11 +195,11 @@ Partial Public Class frmMainMenu
         '
         'gridControl
         '
-        Me.gridControl.AddColumn("C56ce2d977494945334f790c45079654", "No")
-        Me.gridControl.AddColumn("Cbd826e3b9f97ad3432d76c5fd164177d", "Start")
-        Me.gridControl.AddColumn("C0a3eae85f72ba20f1bd76a2205f18071", "End")
-        Me.gridControl.AddColumn("C257da7d1fa4fe9a16f10b1379c4fc4e3", "Ad")
-        Me.gridControl.AddColumn("C2b6806f4dc80544010de26e0c5572f9f", "Text")
+        Me.gridControl.AddColumn("Number", "No")
+        Me.gridControl.AddColumn("FromTime", "Start")
+        Me.gridControl.AddColumn("ToTime", "End")
+        Me.gridControl.AddColumn("Ad", "Ad")
+        Me.gridControl.AddColumn("Translation", "Text")
         Me.gridControl.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gridControl.Name = "gridControl"
         '

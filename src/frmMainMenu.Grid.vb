@@ -56,17 +56,17 @@ Partial Public Class frmMainMenu
 
             ' Each failed conversion leaves the fields already set with their new values, because
             ' the empty Catch stops at the first failure.
-            NodeData = Split(gridControl.CurRow.Cells("Cbd826e3b9f97ad3432d76c5fd164177d").Text, ":", -1, CompareMethod.Binary)
+            NodeData = Split(gridControl.CurRow.Cells("FromTime").Text, ":", -1, CompareMethod.Binary)
             nudFromHours.Value = CDec(NodeData(0))
             nudFromMinutes.Value = CDec(NodeData(1))
             nudFromSeconds.Value = CDec(NodeData(2))
 
-            NodeData = Split(gridControl.CurRow.Cells("C0a3eae85f72ba20f1bd76a2205f18071").Text, ":", -1, CompareMethod.Binary)
+            NodeData = Split(gridControl.CurRow.Cells("ToTime").Text, ":", -1, CompareMethod.Binary)
             nudToHours.Value = CDec(NodeData(0))
             nudToMinutes.Value = CDec(NodeData(1))
             nudToSeconds.Value = CDec(NodeData(2))
 
-            txtTranslation.Text = gridControl.CurRow.Cells("C2b6806f4dc80544010de26e0c5572f9f").Text
+            txtTranslation.Text = gridControl.CurRow.Cells("Translation").Text
 
         Catch ex As Exception
         End Try
@@ -77,7 +77,7 @@ Partial Public Class frmMainMenu
 
                 ' _isScrubbing is True only for the duration of the time assignment.
                 frmMediaPlayer._isScrubbing = True
-                frmMediaPlayer._mediaPlayer.Time = frmMediaPlayer.ParseTime(gridControl.CurRow.Cells("Cbd826e3b9f97ad3432d76c5fd164177d").Text)
+                frmMediaPlayer._mediaPlayer.Time = frmMediaPlayer.ParseTime(gridControl.CurRow.Cells("FromTime").Text)
                 frmMediaPlayer._isScrubbing = False
 
             Catch ex As Exception
@@ -93,17 +93,17 @@ Partial Public Class frmMainMenu
 
             Dim NodeData() As String = Nothing
 
-            NodeData = Split(gridControl.CurRow.Cells("Cbd826e3b9f97ad3432d76c5fd164177d").Text, ":", -1, CompareMethod.Binary)
+            NodeData = Split(gridControl.CurRow.Cells("FromTime").Text, ":", -1, CompareMethod.Binary)
             nudFromHours.Value = CDec(NodeData(0))
             nudFromMinutes.Value = CDec(NodeData(1))
             nudFromSeconds.Value = CDec(NodeData(2))
 
-            NodeData = Split(gridControl.CurRow.Cells("C0a3eae85f72ba20f1bd76a2205f18071").Text, ":", -1, CompareMethod.Binary)
+            NodeData = Split(gridControl.CurRow.Cells("ToTime").Text, ":", -1, CompareMethod.Binary)
             nudToHours.Value = CDec(NodeData(0))
             nudToMinutes.Value = CDec(NodeData(1))
             nudToSeconds.Value = CDec(NodeData(2))
 
-            txtTranslation.Text = gridControl.CurRow.Cells("C2b6806f4dc80544010de26e0c5572f9f").Text
+            txtTranslation.Text = gridControl.CurRow.Cells("Translation").Text
 
         Catch ex As Exception
         End Try

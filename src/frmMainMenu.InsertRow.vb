@@ -4,11 +4,11 @@ Partial Public Class frmMainMenu
     Inherits System.Windows.Forms.Form
 
     ' The grid's column keys: number, start, end, text and ad flag.
-    Private Const giListDosyaAdi As String = "C56ce2d977494945334f790c45079654"
-    Private Const giListBslZaman As String = "Cbd826e3b9f97ad3432d76c5fd164177d"
-    Private Const giListBitZaman As String = "C0a3eae85f72ba20f1bd76a2205f18071"
-    Private Const giListTramlat As String = "C2b6806f4dc80544010de26e0c5572f9f"
-    Private Const giListBitisZamaniText As String = "C257da7d1fa4fe9a16f10b1379c4fc4e3"
+    Private Const giListDosyaAdi As String = "Number"
+    Private Const giListBslZaman As String = "FromTime"
+    Private Const giListBitZaman As String = "ToTime"
+    Private Const giListTramlat As String = "Translation"
+    Private Const giListBitisZamaniText As String = "Ad"
 
     ''' <summary>
     ''' Inserts a blank subtitle row below the current one, timed from the hour, minute and second

@@ -59,11 +59,11 @@ Public Class sub_spliter
     Function Splitter(ByVal fileName) As DataTable
         Dim dt As DataTable = Nothing
         Dim datatbl As New DataTable
-        Dim Col1 As DataColumn = datatbl.Columns.Add("C56ce2d977494945334f790c45079654")
-        Dim Col2 As DataColumn = datatbl.Columns.Add("Cbd826e3b9f97ad3432d76c5fd164177d")
-        Dim Col3 As DataColumn = datatbl.Columns.Add("C0a3eae85f72ba20f1bd76a2205f18071")
-        Dim Col4 As DataColumn = datatbl.Columns.Add("C257da7d1fa4fe9a16f10b1379c4fc4e3")
-        Dim Col5 As DataColumn = datatbl.Columns.Add("C2b6806f4dc80544010de26e0c5572f9f")
+        Dim Col1 As DataColumn = datatbl.Columns.Add("Number")
+        Dim Col2 As DataColumn = datatbl.Columns.Add("FromTime")
+        Dim Col3 As DataColumn = datatbl.Columns.Add("ToTime")
+        Dim Col4 As DataColumn = datatbl.Columns.Add("Ad")
+        Dim Col5 As DataColumn = datatbl.Columns.Add("Translation")
 
         Dim Previousrow As String = ""
         Try
@@ -233,7 +233,7 @@ Public Class sub_spliter
     Public Sub Fix_Lines()
         Try
             For i As Integer = 0 To frmMainMenu.gridControl.Rows.Count - 1
-                frmMainMenu.gridControl.Cells(i, "C56ce2d977494945334f790c45079654").Value = i + 1
+                frmMainMenu.gridControl.Cells(i, "Number").Value = i + 1
             Next
         Catch ex As Exception
         End Try
