@@ -7,7 +7,7 @@ Partial Class frmMainMenu
     ''' Scans every subtitle line against every term. Each match restyles that line's row, writes a
     ''' fixed text into one of its cells and raises total_sub. A summary message is then shown.
     ''' </summary>
-    Private Sub ExportSubtitlesClick(sender As Object, e As EventArgs)
+    Private Sub OnFindAdsClick(sender As Object, e As EventArgs)
         Dim sum_all_of_each As Integer = A.ValueProvider.ReadInt32(1288)
         Dim subs_sum As String = ""
         Dim total_sub As Integer
@@ -78,7 +78,7 @@ Partial Class frmMainMenu
         SingletonHolder1242.Apply(A.ApplicationState.Links.HelpAddress)
     End Sub
 
-    Private Sub CloseClick(sender As Object, e As EventArgs)
+    Private Sub OnFindClick(sender As Object, e As EventArgs)
         A.FindCommand.Run(Me)
     End Sub
 
@@ -88,7 +88,7 @@ Partial Class frmMainMenu
 
     ''' <summary>
     ''' The column names built here from string ids 1309, 1323 and 1162 are the ones
-    ''' WriteLogOnClosing reads per line. Keep both places in step.
+    ''' OnSaveAsFileOk reads per line. Keep both places in step.
     ''' </summary>
     Private Sub BindSubtitleGrid(sender As Object, e As EventArgs)
         Dim table As DataTable = InstanceHolder0572.Run()
@@ -109,12 +109,12 @@ Partial Class frmMainMenu
         SingletonHolder122.Apply(A.LineCounter.Apply(A.SubtitleSource.Apply(Me)))
     End Sub
 
-    Private Sub ApplySplitterClick(sender As Object, e As EventArgs)
+    Private Sub OnRemoveEmptySubsClick(sender As Object, e As EventArgs)
         Dim spliter As sub_spliter = InstanceHolder1302.Run()
         InstanceHolder0382.Apply(spliter)
     End Sub
 
-    Private Sub RefreshListClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveAsClick(sender As Object, e As EventArgs)
         InstanceHolder0102.Apply(Holder14.Apply(Me), A.StringProvider.GetString(10352))
         InstanceHolder0802.Apply(Holder14.Apply(Me), A.StringProvider.GetString(11227))
         Try
@@ -131,7 +131,7 @@ Partial Class frmMainMenu
     ''' Writes one block per line: its number, then start and end times, then text, joined with
     ''' fixed separators.
     ''' </summary>
-    Private Sub WriteLogOnClosing(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnSaveAsFileOk(sender As Object, e As System.ComponentModel.CancelEventArgs)
         Dim file_ As System.IO.StreamWriter = SingletonHolder1322.Run(InstanceHolder060.Apply(Holder14.Apply(Me)), A.ValueProvider.ReadInt32(1388) <> 0, SingletonHolder060.Run())
         For i As Integer = A.ValueProvider.ReadInt32(1396) To A.CountGetter.Apply(A.LineCounter.Apply(A.SubtitleSource.Apply(Me))) - A.ValueProvider.ReadInt32(1392) Step A.ValueProvider.ReadInt32(1440)
             Dim parts As String() = New String(A.ValueProvider.ReadInt32(1400) - 1) {}

@@ -237,11 +237,11 @@ Partial Public Class frmMainMenu
         AddHandler Me.gridControl.CurRowChanged, AddressOf Me.OnGridCurRowChanged
         AddHandler Me.gridControl.KeyDown, AddressOf Me.OnGridKeyDown
         AddHandler Me.DragDrop, AddressOf Me.OnFormDragDrop
-        AddHandler Me.openFileDialog1.FileOk, AddressOf Me.OnFormClosing
-        AddHandler Me.btnAfter.Click, AddressOf Me.ApplyTimeOffsetToGrid
-        AddHandler Me.addContentToolStripMenuItem.Click, AddressOf Me.OnHelpClicked
-        AddHandler Me.findToolStripMenuItem.Click, AddressOf Me.CloseClick
-        AddHandler Me.removeEmptySubsToolStripMenuItem.Click, AddressOf Me.ApplySplitterClick
+        AddHandler Me.openFileDialog1.FileOk, AddressOf Me.OnOpenFileOk
+        AddHandler Me.btnAfter.Click, AddressOf Me.OnAfterClick
+        AddHandler Me.addContentToolStripMenuItem.Click, AddressOf Me.OnAddContentClick
+        AddHandler Me.findToolStripMenuItem.Click, AddressOf Me.OnFindClick
+        AddHandler Me.removeEmptySubsToolStripMenuItem.Click, AddressOf Me.OnRemoveEmptySubsClick
         AddHandler Me.exitToolStripMenuItem.Click, AddressOf Me.OnExitClick
         AddHandler Me.realTimeSyncMenuItem.Click, AddressOf Me.OnRealTimeSyncClick
         Me.ResumeLayout(False)

@@ -14,7 +14,7 @@ Partial Public Class frmMainMenu
     ''' Inserts a blank subtitle row below the current one, timed from the hour, minute and second
     ''' fields. Any exception ends the method silently.
     ''' </summary>
-    Private Sub ApplyTimeOffsetToGrid(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnAfterClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             Dim zFrm As New sub_spliter
             Try

@@ -28,22 +28,22 @@ Partial Public Class frmMainMenu
 
     End Sub
 
-    Private Sub ShowAboutDialog(sender As Object, e As EventArgs)
+    Private Sub OnOpenClick(sender As Object, e As EventArgs)
         InstanceHolder0102.Invoke(InstanceHolder001.Invoke(Me), A.StringProvider.GetString(10352))
         InstanceHolder044.Invoke(InstanceHolder001.Invoke(Me), A.StringProvider.GetString(10391))
         InstanceHolder0802.Invoke(InstanceHolder001.Invoke(Me), "")
         Dim result As DialogResult = Holder120.Invoke(InstanceHolder001.Invoke(Me))
     End Sub
 
-    Private Sub OnFormClosing(sender As Object, e As CancelEventArgs)
+    Private Sub OnOpenFileOk(sender As Object, e As CancelEventArgs)
         LoadSubtitle(InstanceHolder060.Invoke(InstanceHolder001.Invoke(Me)))
     End Sub
 
-    Private Sub OnHelpClicked(sender As Object, e As EventArgs)
+    Private Sub OnAddContentClick(sender As Object, e As EventArgs)
         Holder121.Invoke(A.ApplicationState.Settings.Value, Me)
     End Sub
 
-    Private Sub ProcessSubtitles(sender As Object, e As EventArgs)
+    Private Sub OnDeleteContentClick(sender As Object, e As EventArgs)
         Dim counter As Integer = A.ValueProvider.ReadInt32(1060)
         ' When the prompt returns the compared value, nothing happens. All processing is in the
         ' Else branch.
