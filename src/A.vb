@@ -59,7 +59,7 @@ Public NotInheritable Class A
             Interaction.SaveSetting(AppName, section, key, value)
         End Sub
 
-        Public ReadOnly Property Value As frmAdRemover
+        Public ReadOnly Property AdRulesEditor As frmAdRemover
             Get
                 Return frmAdRemover
             End Get
@@ -67,11 +67,11 @@ Public NotInheritable Class A
     End Class
 
     Public Shared ReadOnly SubtitleSource As New App.Singletons.CallHolder(Function(x) DirectCast(x(0), frmMainMenu).gridControl)
-    Public Shared ReadOnly LineCounter As New App.Singletons.CallHolder(Function(x) x(0).Rows)
+    Public Shared ReadOnly LineList As New App.Singletons.CallHolder(Function(x) x(0).Rows)
     Public Shared ReadOnly CountGetter As New App.Singletons.CallHolder(Function(x) x(0).Count)
     Public Shared ReadOnly EntryAccessor As New App.Singletons.CallHolder(Function(x) x(0).Cells)
-    Public Shared ReadOnly LineAccessor As New App.Singletons.CallHolder(Function(x) x(0)(x(1), x(2)))
-    Public Shared ReadOnly LineReader As New App.Singletons.CallHolder(Function(x) x(0).Value)
+    Public Shared ReadOnly EntryAt As New App.Singletons.CallHolder(Function(x) x(0)(x(1), x(2)))
+    Public Shared ReadOnly ValueReader As New App.Singletons.CallHolder(Function(x) x(0).Value)
     Public Shared ReadOnly TextExtractor As New App.Singletons.CallHolder(Function(x) x(0).ToString())
     Public Shared ReadOnly ContainsChecker As New App.Singletons.CallHolder(Function(x) CStr(x(0)).Contains(CStr(x(1))))
     Public Shared ReadOnly FindCommand As New App.Singletons.CallHolder(Sub(x) frmFind.Show(DirectCast(x(0), Form)))

@@ -16,7 +16,7 @@ Partial Class frmMainMenu
         Try
             ' If the line count cannot be read, a value from the provider is used instead, so
             ' subs_sum always holds a number.
-            subs_sum = A.TextExtractor.Run(A.CountGetter.Apply(A.LineCounter.Apply(A.SubtitleSource.Apply(Me))))
+            subs_sum = A.TextExtractor.Run(A.CountGetter.Apply(A.LineList.Apply(A.SubtitleSource.Apply(Me))))
         Catch ex As Exception
             subs_sum = A.TextExtractor.Run(A.ValueProvider.ReadInt32(1292))
         End Try
@@ -35,7 +35,7 @@ Partial Class frmMainMenu
             subs_sum = AsString.Run(AsDouble.Run(subs_sum) * A.CountGetter.Apply(terms))
             RefreshControl.Apply(Me)
 
-            For i As Integer = A.ValueProvider.ReadInt32(1304) To A.CountGetter.Apply(A.LineCounter.Apply(A.SubtitleSource.Apply(Me))) - A.ValueProvider.ReadInt32(1300) Step A.ValueProvider.ReadInt32(1340)
+            For i As Integer = A.ValueProvider.ReadInt32(1304) To A.CountGetter.Apply(A.LineList.Apply(A.SubtitleSource.Apply(Me))) - A.ValueProvider.ReadInt32(1300) Step A.ValueProvider.ReadInt32(1340)
                 For j As Integer = A.ValueProvider.ReadInt32(1312) To A.CountGetter.Apply(terms) - A.ValueProvider.ReadInt32(1308) Step A.ValueProvider.ReadInt32(1336)
                     ' Each line/term check has its own Try, so one unreadable cell does not stop
                     ' the rest of the scan. Failures add a different provider value to
@@ -43,9 +43,9 @@ Partial Class frmMainMenu
                     Try
                         ' The text read from cell i is tested against term j. A line that matches
                         ' several terms is styled and counted once per term.
-                        If A.ContainsChecker.Apply(A.TextExtractor.Apply(A.LineReader.Apply(A.LineAccessor.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.ValueProvider.ReadInt32(1316)))), AsString.Run(ItemAt.Apply(terms, j))) Then
-                            SetBackColor.Apply(StyleOf.Apply(ItemAt.Apply(A.LineCounter.Apply(A.SubtitleSource.Apply(Me)), i)), AdColor.Run())
-                            SetValue.Apply(A.LineAccessor.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.ValueProvider.ReadInt32(1320)), A.StringProvider.GetString(10865))
+                        If A.ContainsChecker.Apply(A.TextExtractor.Apply(A.ValueReader.Apply(A.EntryAt.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.ValueProvider.ReadInt32(1316)))), AsString.Run(ItemAt.Apply(terms, j))) Then
+                            SetBackColor.Apply(StyleOf.Apply(ItemAt.Apply(A.LineList.Apply(A.SubtitleSource.Apply(Me)), i)), AdColor.Run())
+                            SetValue.Apply(A.EntryAt.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.ValueProvider.ReadInt32(1320)), A.StringProvider.GetString(10865))
                             total_sub = total_sub + A.ValueProvider.ReadInt32(1324)
                         End If
                         sum_all_of_each = sum_all_of_each + A.ValueProvider.ReadInt32(1328)
@@ -99,14 +99,14 @@ Partial Class frmMainMenu
         Dim extra_column As DataColumn = AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(11216))
         ' One empty row is added, with as many slots as the provider value gives.
         Dim first_row As DataRow = AddTableRow.Apply(RowsOf.Apply(table), New Object(A.ValueProvider.ReadInt32(1368) - 1) {})
-        ClearItems.Apply(A.LineCounter.Apply(A.SubtitleSource.Apply(Me)))
+        ClearItems.Apply(A.LineList.Apply(A.SubtitleSource.Apply(Me)))
         FillGrid.Apply(A.SubtitleSource.Apply(Me), table, A.ValueProvider.ReadInt32(1372) <> 0)
         ' A failure here is ignored, so the grid is still set up by the next call.
         Try
             FocusControl.Apply(A.SubtitleSource.Apply(Me))
         Catch ex As Exception
         End Try
-        FitRowHeights.Apply(A.LineCounter.Apply(A.SubtitleSource.Apply(Me)))
+        FitRowHeights.Apply(A.LineList.Apply(A.SubtitleSource.Apply(Me)))
     End Sub
 
     Private Sub OnRemoveEmptySubsClick(sender As Object, e As EventArgs)
@@ -133,17 +133,17 @@ Partial Class frmMainMenu
     ''' </summary>
     Private Sub OnSaveAsFileOk(sender As Object, e As System.ComponentModel.CancelEventArgs)
         Dim file_ As System.IO.StreamWriter = NewWriter.Run(DialogFileName.Apply(SaveDialogOf.Apply(Me)), A.ValueProvider.ReadInt32(1388) <> 0, Utf8.Run())
-        For i As Integer = A.ValueProvider.ReadInt32(1396) To A.CountGetter.Apply(A.LineCounter.Apply(A.SubtitleSource.Apply(Me))) - A.ValueProvider.ReadInt32(1392) Step A.ValueProvider.ReadInt32(1440)
+        For i As Integer = A.ValueProvider.ReadInt32(1396) To A.CountGetter.Apply(A.LineList.Apply(A.SubtitleSource.Apply(Me))) - A.ValueProvider.ReadInt32(1392) Step A.ValueProvider.ReadInt32(1440)
             Dim parts As String() = New String(A.ValueProvider.ReadInt32(1400) - 1) {}
             ' The block number is the row index plus an offset, so numbering need not start at
             ' zero.
             parts(A.ValueProvider.ReadInt32(1404)) = A.TextExtractor.Run(i + A.ValueProvider.ReadInt32(1408))
             parts(A.ValueProvider.ReadInt32(1412)) = A.StringProvider.GetString(10773)
-            parts(A.ValueProvider.ReadInt32(1416)) = TextOf.Apply(A.LineAccessor.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.StringProvider.GetString(1309)))
+            parts(A.ValueProvider.ReadInt32(1416)) = TextOf.Apply(A.EntryAt.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.StringProvider.GetString(1309)))
             parts(A.ValueProvider.ReadInt32(1420)) = A.StringProvider.GetString(10778)
-            parts(A.ValueProvider.ReadInt32(1424)) = TextOf.Apply(A.LineAccessor.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.StringProvider.GetString(1323)))
+            parts(A.ValueProvider.ReadInt32(1424)) = TextOf.Apply(A.EntryAt.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.StringProvider.GetString(1323)))
             parts(A.ValueProvider.ReadInt32(1428)) = A.StringProvider.GetString(10773)
-            parts(A.ValueProvider.ReadInt32(1432)) = TextOf.Apply(A.LineAccessor.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.StringProvider.GetString(1162)))
+            parts(A.ValueProvider.ReadInt32(1432)) = TextOf.Apply(A.EntryAt.Apply(A.EntryAccessor.Apply(A.SubtitleSource.Apply(Me)), i, A.StringProvider.GetString(1162)))
             parts(A.ValueProvider.ReadInt32(1436)) = A.StringProvider.GetString(10789)
             WriteText.Apply(file_, ConcatAll.Run(parts))
         Next

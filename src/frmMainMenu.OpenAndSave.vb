@@ -40,7 +40,7 @@ Partial Public Class frmMainMenu
     End Sub
 
     Private Sub OnAddContentClick(sender As Object, e As EventArgs)
-        ShowOwnedDialog.Invoke(A.ApplicationState.Settings.Value, Me)
+        ShowOwnedDialog.Invoke(A.ApplicationState.Settings.AdRulesEditor, Me)
     End Sub
 
     Private Sub OnDeleteContentClick(sender As Object, e As EventArgs)
@@ -49,7 +49,7 @@ Partial Public Class frmMainMenu
         ' Else branch.
         If ShowMessageBox.Execute(A.StringProvider.GetString(10418), A.StringProvider.GetString(10604), A.ValueProvider.ReadInt32(1064), A.ValueProvider.ReadInt32(1068)) = A.ValueProvider.ReadInt32(1072) Then
         Else
-            Dim countText As String = A.TextExtractor.Execute(A.CountGetter.Invoke(A.LineCounter.Invoke(A.SubtitleSource.Invoke(Me))))
+            Dim countText As String = A.TextExtractor.Execute(A.CountGetter.Invoke(A.LineList.Invoke(A.SubtitleSource.Invoke(Me))))
             Try
                 Dim list As ArrayList = NewList.Execute()
                 ClearItems.Invoke(list)
@@ -63,7 +63,7 @@ Partial Public Class frmMainMenu
                 countText = AsString.Execute(AsDouble.Execute(countText) * A.CountGetter.Invoke(list))
                 RefreshControl.Invoke(Me)
 
-                Dim lastRow As Integer = A.CountGetter.Invoke(A.LineCounter.Invoke(A.SubtitleSource.Invoke(Me))) - A.ValueProvider.ReadInt32(1076)
+                Dim lastRow As Integer = A.CountGetter.Invoke(A.LineList.Invoke(A.SubtitleSource.Invoke(Me))) - A.ValueProvider.ReadInt32(1076)
                 For row As Integer = A.ValueProvider.ReadInt32(1080) To lastRow Step A.ValueProvider.ReadInt32(1108)
                     ' lastItem is recomputed for every row. The outer bound is evaluated once,
                     ' when the loop starts.
@@ -73,10 +73,10 @@ Partial Public Class frmMainMenu
                             ' The inner Try keeps one failing cell from stopping the scan: a
                             ' failure adds a different amount to counter, and the loop moves on to
                             ' the next item.
-                            If SameColor.Execute(BackColorOf.Invoke(StyleOf.Invoke(ItemAt.Invoke(A.LineCounter.Invoke(A.SubtitleSource.Invoke(Me)), row))), AdColor.Execute()) Then
+                            If SameColor.Execute(BackColorOf.Invoke(StyleOf.Invoke(ItemAt.Invoke(A.LineList.Invoke(A.SubtitleSource.Invoke(Me)), row))), AdColor.Execute()) Then
                                 ' Only the matching row's entry is set to an empty string. The row
                                 ' count does not change, so lastRow stays valid.
-                                SetValue.Invoke(A.LineAccessor.Invoke(A.EntryAccessor.Invoke(A.SubtitleSource.Invoke(Me)), row, A.ValueProvider.ReadInt32(1092)), "")
+                                SetValue.Invoke(A.EntryAt.Invoke(A.EntryAccessor.Invoke(A.SubtitleSource.Invoke(Me)), row, A.ValueProvider.ReadInt32(1092)), "")
                             End If
                             counter += A.ValueProvider.ReadInt32(1096)
                         Catch innerEx As Exception
@@ -129,7 +129,7 @@ Partial Public Class frmMainMenu
             A.ValueProvider.ReadInt32(1196), A.ValueProvider.ReadInt32(1200), A.ValueProvider.ReadInt32(1204)),
             A.ValueProvider.ReadInt32(1208) <> 0, Utf8.Execute())
 
-        Dim lastIndex As Integer = A.CountGetter.Invoke(A.LineCounter.Invoke(A.SubtitleSource.Invoke(Me))) - A.ValueProvider.ReadInt32(1212)
+        Dim lastIndex As Integer = A.CountGetter.Invoke(A.LineList.Invoke(A.SubtitleSource.Invoke(Me))) - A.ValueProvider.ReadInt32(1212)
         ' Each entry is written as eight pieces in this order: number, separator, first time,
         ' separator, second time, separator, text and a closing string. The pieces are joined and
         ' written in one call.
@@ -139,11 +139,11 @@ Partial Public Class frmMainMenu
             ' zero.
             parts(A.ValueProvider.ReadInt32(1224)) = A.TextExtractor.Execute(index + A.ValueProvider.ReadInt32(1228))
             parts(A.ValueProvider.ReadInt32(1232)) = A.StringProvider.GetString(10773)
-            parts(A.ValueProvider.ReadInt32(1236)) = TextOf.Invoke(A.LineAccessor.Invoke(A.EntryAccessor.Invoke(A.SubtitleSource.Invoke(Me)), index, A.StringProvider.GetString(1309)))
+            parts(A.ValueProvider.ReadInt32(1236)) = TextOf.Invoke(A.EntryAt.Invoke(A.EntryAccessor.Invoke(A.SubtitleSource.Invoke(Me)), index, A.StringProvider.GetString(1309)))
             parts(A.ValueProvider.ReadInt32(1240)) = A.StringProvider.GetString(10778)
-            parts(A.ValueProvider.ReadInt32(1244)) = TextOf.Invoke(A.LineAccessor.Invoke(A.EntryAccessor.Invoke(A.SubtitleSource.Invoke(Me)), index, A.StringProvider.GetString(1323)))
+            parts(A.ValueProvider.ReadInt32(1244)) = TextOf.Invoke(A.EntryAt.Invoke(A.EntryAccessor.Invoke(A.SubtitleSource.Invoke(Me)), index, A.StringProvider.GetString(1323)))
             parts(A.ValueProvider.ReadInt32(1248)) = A.StringProvider.GetString(10773)
-            parts(A.ValueProvider.ReadInt32(1252)) = TextOf.Invoke(A.LineAccessor.Invoke(A.EntryAccessor.Invoke(A.SubtitleSource.Invoke(Me)), index, A.StringProvider.GetString(1162)))
+            parts(A.ValueProvider.ReadInt32(1252)) = TextOf.Invoke(A.EntryAt.Invoke(A.EntryAccessor.Invoke(A.SubtitleSource.Invoke(Me)), index, A.StringProvider.GetString(1162)))
             parts(A.ValueProvider.ReadInt32(1256)) = A.StringProvider.GetString(10789)
             WriteText.Invoke(writer, ConcatAll.Execute(parts))
         Next
