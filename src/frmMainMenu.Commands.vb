@@ -49,14 +49,8 @@ Partial Class frmMainMenu
                             total_sub = total_sub + A.ValueProvider.ReadInt32(1324)
                         End If
                         sum_all_of_each = sum_all_of_each + A.ValueProvider.ReadInt32(1328)
-                        Try
-                        Catch ex As Exception
-                        End Try
                     Catch ex As Exception
                         sum_all_of_each = sum_all_of_each + A.ValueProvider.ReadInt32(1332)
-                        Try
-                        Catch ex1 As Exception
-                        End Try
                     End Try
                 Next
             Next
@@ -71,7 +65,7 @@ Partial Class frmMainMenu
         gp(A.ValueProvider.ReadInt32(1356)) = A.StringProvider.GetString(10885)
         gp(A.ValueProvider.ReadInt32(1360)) = A.TextExtractor.Run(total_sub)
         gp(A.ValueProvider.ReadInt32(1364)) = A.StringProvider.GetString(10918)
-        Dim ms As DialogResult = ShowMessage.Run(ConcatAll.Run(gp))
+        ShowMessage.Run(ConcatAll.Run(gp))
     End Sub
 
     Private Sub OpenHelpClick(sender As Object, e As EventArgs)
@@ -83,7 +77,7 @@ Partial Class frmMainMenu
     End Sub
 
     Private Sub ShowAboutClick(sender As Object, e As EventArgs)
-        Dim ms As DialogResult = ShowMessage.Run(A.StringProvider.GetString(11084))
+        ShowMessage.Run(A.StringProvider.GetString(11084))
     End Sub
 
     ''' <summary>
@@ -93,12 +87,12 @@ Partial Class frmMainMenu
     Private Sub BindSubtitleGrid(sender As Object, e As EventArgs)
         Dim table As DataTable = NewTable.Run()
         AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(11211))
-        Dim start_column As DataColumn = AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(1309))
-        Dim end_column As DataColumn = AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(1323))
-        Dim text_column As DataColumn = AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(1162))
-        Dim extra_column As DataColumn = AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(11216))
+        AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(1309))
+        AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(1323))
+        AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(1162))
+        AddTableColumn.Apply(ColumnsOf.Apply(table), A.StringProvider.GetString(11216))
         ' One empty row is added, with as many slots as the provider value gives.
-        Dim first_row As DataRow = AddTableRow.Apply(RowsOf.Apply(table), New Object(A.ValueProvider.ReadInt32(1368) - 1) {})
+        AddTableRow.Apply(RowsOf.Apply(table), New Object(A.ValueProvider.ReadInt32(1368) - 1) {})
         ClearItems.Apply(A.LineList.Apply(A.SubtitleSource.Apply(Me)))
         FillGrid.Apply(A.SubtitleSource.Apply(Me), table, A.ValueProvider.ReadInt32(1372) <> 0)
         ' A failure here is ignored, so the grid is still set up by the next call.

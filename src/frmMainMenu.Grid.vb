@@ -7,10 +7,10 @@ Partial Public Class frmMainMenu
     
         ' Expects "HH:MM:SS,mmm"; any other count of colon or comma parts returns 0 rather than
         ' throwing. Example: "01:02:03,456" gives 3723456.
-        Dim arrMain() As String = TimeString.Split(Chr(58))
+        Dim arrMain() As String = TimeString.Split(":"c)
         If arrMain.Length <> 3 Then Return 0
 
-        Dim arrSecs() As String = arrMain(2).Split(Chr(44))
+        Dim arrSecs() As String = arrMain(2).Split(","c)
         If arrSecs.Length <> 2 Then Return 0
 
         ' The string-to-Integer conversions throw on non-numeric parts.
@@ -28,7 +28,7 @@ Partial Public Class frmMainMenu
     ''' </summary>
     Private Function ParseTwoPartKey(TimeString As String) As Long
 
-        Dim arrParts() As String = TimeString.Split(Chr(44))
+        Dim arrParts() As String = TimeString.Split(","c)
 
         Dim Sc As Long = 0
         Dim Mi As Long = 0

@@ -16,7 +16,6 @@ Partial Public Class frmMainMenu
     ''' </summary>
     Private Sub OnAfterClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Dim zFrm As New sub_spliter
             Try
                 ' Captured before Rows.Add appends at the end, so Move below can place the new row
                 ' right after the current one.
@@ -83,7 +82,6 @@ Partial Public Class frmMainMenu
                 secilenSatir.Move(secilenSatirIndex + 1)
                 secilenSatir.Cells(giListBslZaman).Selected = True
                 gridControl.PerformAction(iGActions.GoNextRow)
-                zFrm.Dispose()
                 gridControl.Rows.AutoHeight()
             Catch ex As Exception
             End Try

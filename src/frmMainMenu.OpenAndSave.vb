@@ -32,7 +32,7 @@ Partial Public Class frmMainMenu
         SetDialogTitle.Invoke(OpenDialogOf.Invoke(Me), A.StringProvider.GetString(10352))
         SetDialogFilter.Invoke(OpenDialogOf.Invoke(Me), A.StringProvider.GetString(10391))
         SetDialogFileName.Invoke(OpenDialogOf.Invoke(Me), "")
-        Dim result As DialogResult = ShowFileDialog.Invoke(OpenDialogOf.Invoke(Me))
+        ShowFileDialog.Invoke(OpenDialogOf.Invoke(Me))
     End Sub
 
     Private Sub OnOpenFileOk(sender As Object, e As CancelEventArgs)
@@ -113,7 +113,7 @@ Partial Public Class frmMainMenu
             Catch saveError As Exception
                 ' If the removal fails, a message naming the path is shown and the method returns
                 ' before the writer is created, so nothing is written.
-                Dim errorResult As DialogResult = ShowMessage.Execute(ConcatThree.Execute(A.StringProvider.GetString(10675),
+                ShowMessage.Execute(ConcatThree.Execute(A.StringProvider.GetString(10675),
                     ReplaceText.Execute(ReplaceText.Execute(TitleOf.Invoke(Me), A.StringProvider.GetString(1179), "",
                     A.ValueProvider.ReadInt32(1160), A.ValueProvider.ReadInt32(1164), A.ValueProvider.ReadInt32(1168)),
                     A.StringProvider.GetString(10645), A.StringProvider.GetString(10654),
@@ -152,7 +152,7 @@ Partial Public Class frmMainMenu
         ' the user is told.
         CloseWriter.Invoke(writer)
 
-        Dim doneResult As DialogResult = ShowMessage.Execute(ConcatTwo.Execute(A.StringProvider.GetString(10798),
+        ShowMessage.Execute(ConcatTwo.Execute(A.StringProvider.GetString(10798),
             ReplaceText.Execute(ReplaceText.Execute(TitleOf.Invoke(Me), A.StringProvider.GetString(1179), "",
             A.ValueProvider.ReadInt32(1264), A.ValueProvider.ReadInt32(1268), A.ValueProvider.ReadInt32(1272)),
             A.StringProvider.GetString(10645), A.StringProvider.GetString(10654),

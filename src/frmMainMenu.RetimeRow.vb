@@ -4,9 +4,7 @@ Partial Public Class frmMainMenu
 
     Private Sub RefreshSubtitleRow(sender As Object, e As EventArgs)
         Try
-            Dim SpliterUI As New sub_spliter
             Try
-                Dim Row As Integer = gridControl.DefaultRow.Height
                 ' With no current cell, CurCell is Nothing and this line throws, which the Catch
                 ' swallows.
                 Dim ClickedRow As iGRow = gridControl.CurCell.Row
@@ -64,7 +62,6 @@ Partial Public Class frmMainMenu
                 ' This puts the row back to the grid's default height.
                 ClickedRow.Height = gridControl.DefaultRow.Height
                 ClickedRow.Cells.Item(A.StringProvider.GetString(1309)).Selected = A.ValueProvider.ReadInt32(1584) <> 0
-                SpliterUI.Dispose()
                 gridControl.CurCell.EnsureVisible()
                 gridControl.PerformAction(CType(A.ValueProvider.ReadInt32(1588), iGActions))
 

@@ -4,7 +4,6 @@ Imports TenTec.Windows.iGridLib
 
 
 Public Class sub_spliter
-    Inherits System.ComponentModel.Component
 
     Private Function DetectUTF8(sFile As String) As Encoding
         'To detect utf-8 encoding without BOM
@@ -59,11 +58,11 @@ Public Class sub_spliter
     Function Splitter(ByVal fileName) As DataTable
         Dim dt As DataTable = Nothing
         Dim datatbl As New DataTable
-        Dim Col1 As DataColumn = datatbl.Columns.Add("Number")
-        Dim Col2 As DataColumn = datatbl.Columns.Add("FromTime")
-        Dim Col3 As DataColumn = datatbl.Columns.Add("ToTime")
-        Dim Col4 As DataColumn = datatbl.Columns.Add("Ad")
-        Dim Col5 As DataColumn = datatbl.Columns.Add("Translation")
+        datatbl.Columns.Add("Number")
+        datatbl.Columns.Add("FromTime")
+        datatbl.Columns.Add("ToTime")
+        datatbl.Columns.Add("Ad")
+        datatbl.Columns.Add("Translation")
 
         Dim Previousrow As String = ""
         Try
@@ -134,11 +133,7 @@ Public Class sub_spliter
     Public Function Split_Array(ByVal txt As String)
 
 
-        Dim Array_List As ArrayList = New ArrayList()
-        Array_List.Clear()
-
         Dim Array_List_line_index As ArrayList = New ArrayList()
-        Array_List_line_index.Clear()
 
         Dim lines As String = txt
 
