@@ -9,7 +9,7 @@ Public Class frmMediaPlayer
     Friend _isScrubbing As Boolean = False
     Dim _libVLC As LibVLC
     Friend _mediaPlayer As MediaPlayer
-    Dim isPlaying As Boolean = False
+    Dim isShowingProgress As Boolean = False
     Dim subtitleCues As New List(Of SubtitleCue)
 
     Private Sub PopulateSubList()
@@ -174,7 +174,7 @@ Public Class frmMediaPlayer
     End Function
 
     Private Sub TrBar_ValueChanged(sender As Object, e As EventArgs) Handles trBar.ValueChanged
-        If isPlaying OrElse _mediaPlayer Is Nothing OrElse _mediaPlayer.Length = 0 Then
+        If isShowingProgress OrElse _mediaPlayer Is Nothing OrElse _mediaPlayer.Length = 0 Then
             Exit Sub
         Else
             ' Setting Value here, including from MouseUp, seeks the player to that millisecond.
@@ -238,10 +238,10 @@ Public Class frmMediaPlayer
             Dim newValue As Integer = CInt(position)
             If newValue >= 0 AndAlso newValue <= trBar.Maximum Then
                 ' While the user holds the mouse on the bar, playback progress must not move the
-                ' thumb. isPlaying keeps TrBar_ValueChanged from seeking to the reported time.
-                isPlaying = True
+                ' thumb. isShowingProgress keeps TrBar_ValueChanged from seeking to the reported time.
+                isShowingProgress = True
                 If _isScrubbing = False Then trBar.Value = newValue
-                isPlaying = False
+                isShowingProgress = False
             End If
         End If
     End Sub
