@@ -12,7 +12,7 @@ Public Class clsSubSpliter
         Return cSpl.Splitter(path)
     End Function
 
-    Public Shared Sub SaveFile(cSpl As sub_spliter)
+    Public Shared Sub ColorRows(cSpl As sub_spliter)
         cSpl.Color_Rows()
     End Sub
 
@@ -33,10 +33,10 @@ Public Class clsSpeech
 
 End Class
 
-Public Class clsFolderStructure
+Public Class clsGridFiller
 
     ''' <summary>Replaces the form's grid rows with the table's rows, five cells each.</summary>
-    Public Shared Sub ReadFile(cSpl As sub_spliter, form As frmMainMenu, table As DataTable, mode As SpeechMode)
+    Public Shared Sub Fill(cSpl As sub_spliter, form As frmMainMenu, table As DataTable, mode As SpeechMode)
         Dim records As DataRowCollection = table.Rows
         form.gridControl.Rows.Clear()
         For Each record As DataRow In records

@@ -87,16 +87,16 @@ Partial Public Class frmMainMenu
     ''' </summary>
     Private Sub LoadSubtitle(path As String)
         Try
-            ' This one cSpl instance is handed to ReadFile, to clsFolderStructure.ReadFile and
-            ' finally to SaveFile, so all three work on the same object.
+            ' This one cSpl instance is handed to ReadFile, to clsGridFiller.Fill and
+            ' finally to ColorRows, so all three work on the same object.
             Dim cSpl = clsSubSpliter.ReadGenerateFile()
             Dim RecSub As DataTable = clsSubSpliter.ReadFile(cSpl, path)
             ' Runs on every load, always before InitiateSpeech(Me), so keep this order.
             clsSpeech.DestorySad()
             clsSpeech.InitiateSpeech(Me)
             ' Runs with SpeechMode.dontspeek, after RecSub has been read from path.
-            clsFolderStructure.ReadFile(cSpl, Me, RecSub, SpeechMode.dontspeek)
-            clsSubSpliter.SaveFile(cSpl)
+            clsGridFiller.Fill(cSpl, Me, RecSub, SpeechMode.dontspeek)
+            clsSubSpliter.ColorRows(cSpl)
             ' A failure while exposing grid data is ignored here, so the title and times below are
             ' still updated.
             Try
